@@ -1,4 +1,4 @@
-Imports Container
+Imports Econtainer.Container
 Module _FR40
 
     ''' <summary>

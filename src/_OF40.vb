@@ -1,4 +1,4 @@
-Imports Container
+Imports Econtainer.Container
 
 ''' <summary>
 ''' Builds the drawable parts of the OF40 model; the only member here is loadElementsOF40.

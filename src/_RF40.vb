@@ -1,4 +1,4 @@
-Imports Container
+Imports Econtainer.Container
 Imports System.Collections.Generic
 
 Module _RF40
