@@ -19,7 +19,21 @@ Public Class HoneywellPrinter
 
     Public Sub TestPage()
         Try
-
+            ' Same path as print: the page goes to a file in pathTemp, named by the time in ticks,
+            ' and the print tool of the port type prints that file.
+            Dim file As String
+            Dim exe As String
+            Directory.CreateDirectory(_Definitions.pathTemp & "\")
+            file = _Definitions.pathTemp & "\" & Now.Ticks.ToString
+            If TipoPuerto = Econtainer.Printing.TipoPuerto.IrDA Then
+                exe = "\Program Files\Power Tools\IrDAPrintCE.exe"
+            Else
+                exe = "\Program Files\Power Tools\BTPrint.exe"
+            End If
+            Using sw As New StreamWriter(file)
+                sw.WriteLine(GetTestPageBuffer(PageWidth))
+            End Using
+            Diagnostics.Process.Start(exe, file)
         Catch e As Exception
             Throw e
         End Try
