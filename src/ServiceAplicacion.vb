@@ -13,8 +13,10 @@ Public Class ServiceAplicacion
     Public Sub Iniciar()
         Try
             pathStorageCard = IO.Path.GetDirectoryName(GetType(ServiceAplicacion).Assembly.Location)
-            pathDatabase = pathStorageCard & "\Database"
-            pathTemp = pathStorageCard & "\Temp"
+            pathDatabase = IO.Path.Combine(pathStorageCard, "Database")
+            ' Ends in the separator: the update is saved as pathTemp & nombre, and the print tools are
+            ' handed pathTemp & "\" & file, whose backslash the shell would otherwise swallow.
+            pathTemp = IO.Path.Combine(pathStorageCard, "Temp") & IO.Path.DirectorySeparatorChar
             IO.Directory.CreateDirectory(pathDatabase)
             IO.Directory.CreateDirectory(pathTemp)
             SqlCEDataSource = "Data Source = " & pathDatabase & "\" & fileSdf
