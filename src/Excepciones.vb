@@ -38,7 +38,7 @@ Module Excepciones
             Return
         End If
         If Contains(message) Then
-            MessageBox.Show(GetMessage(message), "BRIVIVIA", buttons, icon, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(GetMessage(message), "BRIVIVIA", CType(buttons, MessageBoxButtons), icon, MessageBoxDefaultButton.Button1)
         Else
             If MessageBox.Show("EXCEPCION NO DEFINIDA, DESEA ENVIAR MENSAJE DE ERROR?", "BRIVIVIA", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 queueMessages.Enqueue(New Message(message))
