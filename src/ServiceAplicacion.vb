@@ -12,7 +12,7 @@ Public Class ServiceAplicacion
     ''' </summary>
     Public Sub Iniciar()
         Try
-            pathStorageCard = IO.Path.GetDirectoryName(GetType(ServiceAplicacion).Assembly.Location)
+            pathStorageCard = IO.Path.GetDirectoryName(New Uri(GetType(ServiceAplicacion).Assembly.CodeBase).LocalPath)
             pathDatabase = IO.Path.Combine(pathStorageCard, "Database")
             ' Ends in the separator: the update is saved as pathTemp & nombre, and the print tools are
             ' handed pathTemp & "\" & file, whose backslash the shell would otherwise swallow.

@@ -1,0 +1,3 @@
+Public Class FrmConsultarCliente
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmConsultarTransportadora
+    Inherits Form
+End Class

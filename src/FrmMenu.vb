@@ -1,0 +1,3 @@
+Public Class FrmMenu
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class Sesion
+    Public Shared s_ruta As String
+End Class

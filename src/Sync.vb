@@ -1,0 +1,3 @@
+Public Class Sync
+    Inherits Form
+End Class

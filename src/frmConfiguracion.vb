@@ -1,0 +1,3 @@
+Public Class frmConfiguracion
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmContainer3D
+    Inherits Form
+End Class

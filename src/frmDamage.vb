@@ -1,0 +1,6 @@
+Public Class frmDamage
+    Inherits Form
+
+    Public Sub Initialize()
+    End Sub
+End Class

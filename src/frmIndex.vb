@@ -1,0 +1,3 @@
+Public Class frmIndex
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmInfoAdicional
+    Inherits Form
+End Class

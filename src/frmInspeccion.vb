@@ -1,0 +1,3 @@
+Public Class frmInspeccion
+    Inherits Form
+End Class

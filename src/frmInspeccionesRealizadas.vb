@@ -1,0 +1,3 @@
+Public Class frmInspeccionesRealizadas
+    Inherits Form
+End Class

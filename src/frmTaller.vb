@@ -1,0 +1,3 @@
+Public Class frmTaller
+    Inherits Form
+End Class
