@@ -1,3 +1,6 @@
 Public Class FrmMenu
     Inherits Form
+
+    Public Sub Initialize()
+    End Sub
 End Class

@@ -1,3 +1,6 @@
 Public Class frmConfiguracion
     Inherits Form
+
+    Public Sub Initialize()
+    End Sub
 End Class

@@ -1,3 +1,6 @@
 Public Class frmIndex
     Inherits Form
+
+    Public Sub Initialize()
+    End Sub
 End Class

@@ -1,3 +1,6 @@
 Public Class frmInspeccionesRealizadas
     Inherits Form
+
+    Public Sub Initialize()
+    End Sub
 End Class
