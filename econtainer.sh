@@ -12,9 +12,11 @@ dotnet build -nologo -v q stubs/Installer/Installer.vbproj
 dotnet build -nologo -v q stubs/Server/Server.vbproj
 dotnet build -nologo -v q src/Econtainer.vbproj
 # The print tools live where the program names them: \Program Files\Power Tools\ on the handheld.
-mkdir -p "/Program Files/Power Tools"
-cp stubs/PrintTools/bin/Debug/net48/PrintTool.exe "/Program Files/Power Tools/BTPrint.exe"
-cp stubs/PrintTools/bin/Debug/net48/PrintTool.exe "/Program Files/Power Tools/IrDAPrintCE.exe"
+SUDO=""
+[ "$(id -u)" = 0 ] || SUDO=sudo
+$SUDO mkdir -p "/Program Files/Power Tools"
+$SUDO cp stubs/PrintTools/bin/Debug/net48/PrintTool.exe "/Program Files/Power Tools/BTPrint.exe"
+$SUDO cp stubs/PrintTools/bin/Debug/net48/PrintTool.exe "/Program Files/Power Tools/IrDAPrintCE.exe"
 
 display() {
     if [ -z "${DISPLAY:-}" ]; then
