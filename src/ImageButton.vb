@@ -235,6 +235,17 @@ Public Class ImageButton : Inherits Control
         _BPushed = False
     End Sub
 
+    ' The border shows the focused button, so a change of focus paints it again.
+    Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
+        Invalidate()
+        MyBase.OnGotFocus(e)
+    End Sub
+
+    Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
+        Invalidate()
+        MyBase.OnLostFocus(e)
+    End Sub
+
     Public Sub Me_OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Enter Then _BPushed = True
     End Sub
