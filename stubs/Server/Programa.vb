@@ -14,7 +14,8 @@ Module Programa
         Dim puerto As Integer = If(args.Length > 0, CInt(args(0)), 8089)
         Dim almacen As String = If(args.Length > 1, args(1), Path.Combine(Path.GetTempPath(), "econtainer-server-store.xml"))
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
-        Datos.Cargar(Path.Combine(dir, "datos.xml"), almacen)
+        ' A test may start a server on another data file: ECONTAINER_DATOS=<file>.
+        Datos.Cargar(If(Environment.GetEnvironmentVariable("ECONTAINER_DATOS"), Path.Combine(dir, "datos.xml")), almacen)
         dirUpdates = Path.Combine(dir, "updates")
 
         soap.Registrar("Sincronizacion", GetType(WRSincronizacion.Sincronizacion), New WRSincronizacion.Servicio)
