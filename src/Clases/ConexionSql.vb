@@ -152,7 +152,7 @@ Namespace Clases
                 ' The whole TlTallerDTO is serialised and sent, nested naviera and estado objects
                 ' included.
                 webTaller.retirarContenedorTaller(idPatio, taller, fecha, usuario, terminal)
-                Return Nothing
+                Return True
             Catch ex As Exception
                 Return Nothing
             End Try
