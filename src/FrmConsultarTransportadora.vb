@@ -1,6 +1,73 @@
+''' <summary>
+''' Looks up carriers by name in the loaded list; the one chosen becomes the carrier of the
+''' inspection's guide.
+''' </summary>
 Public Class FrmConsultarTransportadora
-    Inherits Form
+
+    Public Sub New()
+        MyBase.New()
+
+        InitializeComponent()
+
+        ' Set key preview to true to get keyboard event
+        Me.KeyPreview = True
+    End Sub
 
     Public Sub Initialize()
+        Try
+            lbldate.Text = Device.fecha.Day & " " & _Definitions.months(Device.fecha.Month) & " " & Device.fecha.Year
+            LblInspector.Text = _Definitions.usuario.nombre
+            Device.NumLookTriger(LblNumLook)
+            TxtBuscar.Text = ""
+            LstTransportadoras.DataSource = Nothing
+        Catch ex As Exception
+            _Definitions.queueMessages.Enqueue(New _Definitions.Message("FrmConsultarTransportadora.Initialize: " & ex.Message))
+        End Try
     End Sub
+
+    Private Sub BtnBuscar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnBuscar.Click
+        Try
+            Dim lista As List(Of TrTransportadoraBE) = New ServiceInspecciones().consultarTransportadorasPorNombre(TxtBuscar.Text.Trim)
+            LstTransportadoras.DataSource = lista
+            LstTransportadoras.DisplayMember = "nombre"
+            If lista.Count = 0 Then
+                MessageBox.Show("No se encontraron transportadoras", "BRIVIVIA", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            End If
+        Catch ex As Exception
+            Excepciones.Show(ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub MISeleccionar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MISeleccionar.Click
+        If LstTransportadoras.SelectedItem Is Nothing Then
+            MessageBox.Show("Seleccione una transportadora", "BRIVIVIA", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            Exit Sub
+        End If
+        inspeccion.guia.transportadora = CType(LstTransportadoras.SelectedItem, TrTransportadoraBE)
+        BackForm_Action()
+    End Sub
+
+    Private Sub MIAtras_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MIAtras.Click
+        BackForm_Action()
+    End Sub
+
+    Private Sub BackForm_Action()
+        _Definitions._frmInspeccion.Initialize()
+        _Definitions._frmInspeccion.Show()
+        Me.Hide()
+    End Sub
+
+    Private Sub FrmConsultarTransportadora_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+        Device.NumLookTriger(LblNumLook)
+    End Sub
+
+    Private Sub frmIndex_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
+        If e.KeyValue = 115 Then
+            If MessageBox.Show("Seguro que desea salir de la aplicacion?", "Alerta", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
+                ServiceAplicacion.Salir(Me)
+            End If
+            e.Handled = True
+        End If
+    End Sub
+
 End Class

@@ -1,0 +1,138 @@
+''' <summary>
+''' An inspection made through its screens: the container's contract from the central server, the
+''' client, the damage list, saving, the printed note and the sending.
+''' </summary>
+Public Class InspeccionTests
+
+    Public Sub New()
+        BaseNueva()
+        usuario = New TrUsuarioBE("jperez", "1111", "Juan Perez", 1, Role.INSPECTOR_INTERIOR)
+        sucursalActual = New PmSucursalBE(1, "Cartagena")
+        patioActual = New PmPatioBE(11, "Patio Mamonal", "I", 1)
+        Device.fecha = Now
+        inspeccion = New IpInspeccionBE
+    End Sub
+
+    ''' <summary>The catalogues of branch 1 from the central server, loaded as at log-in.</summary>
+    Private Sub Catalogos()
+        Dim ws As New WRSincronizacion.Sincronizacion
+        Dim s As New ServiceSincronizacion
+        Dim p As New ProgressBar With {.Maximum = 100000}
+        Dim u As String = usuario.usuario
+        Dim t As String = Device.SerialNumber
+        s.sincronizarNavieras(ws.consultarNavieras(1, u, t), p)
+        s.sincronizarTransportadoras(ws.consultarTransportadoras(u, t), p)
+        s.sincronizarElementos(ws.consultarElementos(u, t), p)
+        s.sincronizarDanos(ws.consultarDanos(u, t), p)
+        s.sincronizarReparaciones(ws.consultarReparaciones(u, t), p)
+        s.sincronizarTipoContenedores(ws.consultarTiposContenedor(u, t), p)
+        s.sincronizarEstadosFisicos(ws.consultarEstadosFisicos(u, t), p)
+        s.sincronizarMateriales(ws.consultarMateriales(u, t), p)
+        s.sincronizarTipoMovimientos(ws.consultarTiposMovimiento(u, t), p)
+        s.sincronizarClaseMovimientos(ws.consultarClasesMovimiento(u, t), p)
+        s.sincronizarServiciosHoraHombre(ws.consultarServiciosHoraHombre(1, u, t), p)
+        trm = New ServiceWeb().consultarTrm(Device.fecha.ToString("yyyy-MM-dd"))
+        Dim servicio As New ServiceInspecciones
+        servicio.consultarTablas()
+    End Sub
+
+    Private Function Consultar(ByVal sigla As String, ByVal numero As String, ByVal digito As String) As frmInspeccion
+        _frmInspeccion = New frmInspeccion
+        _frmInspeccion.Initialize()
+        _frmInspeccion.Show()
+        _frmInspeccion.TxtSigla.Text = sigla
+        _frmInspeccion.TxtNumero.Text = numero
+        _frmInspeccion.TxtDigito.Text = digito
+        _frmInspeccion.BtnConsultar.PerformClick()
+        Return _frmInspeccion
+    End Function
+
+    <Fact>
+    Public Sub InspeccionConContratoSeGuardaImprimeYEnvia()
+        Using s As New ServidorCentral(), d As New Dialogos()
+            Catalogos()
+            Dim impreso As String = IO.Path.GetTempFileName()
+            Environment.SetEnvironmentVariable("ECONTAINER_PRINTER", impreso)
+            Dim m As New ServiceMantenimiento
+            m.agregarImpresora(New PmImpresoraBE("P1", Printing.Driver.PrinterASCII, Printing.TipoPuerto.Serial, "COM1:", 32, "N"))
+            m.establecerImpresoraPredeterminada("P1")
+
+            Dim f As frmInspeccion = Consultar("TCLU", "100001", "9")
+            Dim hecha As IpInspeccionBE = inspeccion
+            Assert.Equal("CT-1001", hecha.guia.numeroContrato)
+            Assert.Equal("DR20", f.CmbTipoContenedor.Text)
+            Assert.Equal(32000.0, valorHoraHombre)
+            Assert.Equal(2, hecha.detalleGuia.FindAll(Function(r) r.readerOnly).Count)
+            Assert.Equal("Panel de Techo", hecha.detalleGuia(0).elemento.nombre)
+
+            f.MICliente.PerformClick()
+            _frmConsultarCliente.TxtBuscar.Text = "800987654"
+            _frmConsultarCliente.BtnBuscar.PerformClick()
+            _frmConsultarCliente.LstClientes.SelectedIndex = 0
+            _frmConsultarCliente.MISeleccionar.PerformClick()
+            Assert.Equal(102, hecha.guia.cliente.id)
+            Assert.Equal("Comercializadora del Caribe Ltda", f.LblCliente.Text)
+
+            Dim lista As New frmListaDanios
+            lista.Initialize()
+            lista.Show()
+            Assert.Equal(2, CType(lista.DataGridDanios.DataSource, Array).Length)
+            lista.MIEliminar.PerformClick()
+            Assert.Contains("No se puede eliminar el daño seleccionado", d.Textos)
+            Assert.Equal(2, hecha.detalleGuia.Count)
+            lista.Close()
+
+            f.CmbEstadoFisico.SelectedValue = 2
+            f.CmbFullEmpty.SelectedIndex = 1
+            f.CmbOxidacion.SelectedIndex = 0
+            f.MISiguiente.PerformClick()
+            Assert.True(_frmContainer3D.Visible)
+            _frmContainer3D.Hide()
+            f.MIGuardar.PerformClick()
+
+            Assert.Same(hecha, listaInspecciones.Single())
+            Assert.NotEqual(0, hecha.guia.idGuia)
+            Assert.NotSame(hecha, inspeccion)
+            Assert.Contains("Contenedor: TCLU100001-9", IO.File.ReadAllText(impreso))
+            Dim servicio As New ServiceInspecciones
+            servicio.EnviarInspecciones()
+            Assert.Equal("S", hecha.guia.estado)
+            Assert.Contains("numeroContrato=""CT-1001""", s.Guardado())
+            IO.File.Delete(impreso)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DigitoDeChequeoErradoSeAvisa()
+        Using d As New Dialogos()
+            Consultar("TCLU", "100001", "3")
+            Assert.Contains("El digito de chequeo no corresponde al contenedor", d.Textos)
+            Assert.Null(inspeccion.guia.naviera)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContenedorSinContratoSeAvisa()
+        Using s As New ServidorCentral(), d As New Dialogos()
+            Dim servicio As New ServiceInspecciones
+            Consultar("ABCU", "123456", servicio.DigitoContenedor("ABCU", "123456").ToString())
+            Assert.Contains(Excepciones.GetMessage("IPC-001"), d.Textos)
+            Assert.Null(inspeccion.guia.naviera)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClienteSinCoincidenciasSeAvisa()
+        Using s As New ServidorCentral(), d As New Dialogos()
+            Dim f As New FrmConsultarCliente
+            f.Initialize()
+            f.Show()
+            f.RbNombre.Checked = True
+            f.TxtBuscar.Text = "Nadie Conocido"
+            f.BtnBuscar.PerformClick()
+            Assert.Contains("No se encontraron clientes", d.Textos)
+            f.Close()
+        End Using
+    End Sub
+
+End Class
