@@ -47,6 +47,7 @@ Partial Class frmImpresora
         '
         'OK_Button
         '
+        Me.OK_Button.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.OK_Button.Location = New System.Drawing.Point(24, 163)
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(72, 20)
@@ -55,6 +56,7 @@ Partial Class frmImpresora
         '
         'Cancel_Button
         '
+        Me.Cancel_Button.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.Cancel_Button.Location = New System.Drawing.Point(139, 163)
         Me.Cancel_Button.Name = "Cancel_Button"
         Me.Cancel_Button.Size = New System.Drawing.Size(72, 20)

@@ -30,9 +30,9 @@ Public Module Entorno
         trm = Nothing
     End Sub
 
-    ''' <summary>The repository's folder, found upwards from the test assembly.</summary>
+    ''' <summary>The repository's folder, found upwards from the test assembly's own place (the runner loads a shadow copy).</summary>
     Public Function Raiz() As String
-        Dim dir As String = IO.Path.GetDirectoryName(GetType(Entorno).Assembly.Location)
+        Dim dir As String = IO.Path.GetDirectoryName(New Uri(GetType(Entorno).Assembly.CodeBase).LocalPath)
         While Not IO.Directory.Exists(IO.Path.Combine(dir, "stubs"))
             dir = IO.Path.GetDirectoryName(dir)
         End While
