@@ -89,7 +89,7 @@ Public Class HoneywellPrinter
             str &= Printing.FormatString("MICROSOFT WINDOWS MOBILE", width, Printing.Align.Center, True) & vbCrLf
             str &= vbCrLf
             str &= Printing.FormatString("Test page", width, Printing.Align.Center, True) & vbCrLf
-            str &= Printing.GetLine("-"c, width)
+            str &= Printing.GetLine("-"c, width) & vbCrLf
             str &= "Date: " & Now & vbCrLf
             str = str & Printing.GetLine("-"c, width) & vbCrLf
             Return str
