@@ -128,6 +128,7 @@ Partial Class frmActualizacion
         '
         'BtnInstalar
         '
+        Me.BtnInstalar.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.BtnInstalar.Location = New System.Drawing.Point(101, 75)
         Me.BtnInstalar.Name = "BtnInstalar"
         Me.BtnInstalar.Size = New System.Drawing.Size(74, 20)

@@ -74,7 +74,7 @@ Public Class JobsTests
 
                 Esperar(Function() IO.File.ReadAllText(registro) <> "")
                 Dim linea() As String = IO.File.ReadAllText(registro).Split(ControlChars.Tab)
-                Assert.Equal(IO.Path.Combine(IO.Path.GetTempPath(), "Econtainer.CAB"), linea(0))
+                Assert.Equal("/tmp/Econtainer.CAB", linea(0))
                 Assert.Equal(New IO.FileInfo(IO.Path.Combine(Raiz(), "stubs", "Server", "bin", "Debug", "net48", "updates", "Econtainer.CAB")).Length.ToString(), linea(1))
                 Assert.Contains("Descargando", _frmActualizacion.LblEstado.Text)
                 Assert.Empty(d.Textos)
@@ -84,10 +84,11 @@ Public Class JobsTests
         Finally
             Environment.SetEnvironmentVariable("ECONTAINER_INSTALLER_LOG", Nothing)
             IO.File.Delete(registro)
-            ' The program has left: its screens are made anew.
-            _frmIndex = Nothing
-            _frmMenu = Nothing
-            _frmActualizacion = Nothing
+            ' The program has left (Application.Exit closed its screens): they are made anew.
+            For Each campo As Reflection.FieldInfo In GetType(frmIndex).Assembly.GetType("Econtainer._Definitions").GetFields()
+                Dim f As Form = TryCast(campo.GetValue(Nothing), Form)
+                If f IsNot Nothing AndAlso f.IsDisposed Then campo.SetValue(Nothing, Nothing)
+            Next
         End Try
     End Sub
 
