@@ -32,7 +32,7 @@ Public Module Entorno
 
     ''' <summary>The repository's folder, found upwards from the test assembly.</summary>
     Public Function Raiz() As String
-        Dim dir As String = IO.Path.GetDirectoryName(GetType(Entorno).Assembly.Location)
+        Dim dir As String = IO.Path.GetDirectoryName(New Uri(GetType(Entorno).Assembly.CodeBase).LocalPath)
         While Not IO.Directory.Exists(IO.Path.Combine(dir, "stubs"))
             dir = IO.Path.GetDirectoryName(dir)
         End While
