@@ -657,9 +657,12 @@ Public Class ServiceInspecciones
 
 			' Cost lookup walks four nested levels: the shipping line's cost table, element,
 			' damage, then repair. The last level's keys are the cost entries themselves. A
-			' missing table, element or damage level throws a null reference here. A missing
-			' repair level leaves costs empty and ends in LIQ-002.
-			Dim o As Hashtable = CType(CType(CType(CType(HashtableTablaCostos(inspeccion.guia.naviera.idTablaCostos), Hashtable)(r.elemento.codigo), Hashtable)(r.dano.codigo), Hashtable)(r.reparacion.codigo), Hashtable)
+			' missing level, whichever it is, leaves costs empty and ends in LIQ-002.
+			Dim o As Hashtable = Nothing
+			Try
+				o = CType(CType(CType(CType(HashtableTablaCostos(inspeccion.guia.naviera.idTablaCostos), Hashtable)(r.elemento.codigo), Hashtable)(r.dano.codigo), Hashtable)(r.reparacion.codigo), Hashtable)
+			Catch ex As NullReferenceException
+			End Try
             If (Not o Is Nothing) Then
                 For Each item As DictionaryEntry In o
                     Dim c As TcTablaCostosBE = DirectCast(item.Key, TcTablaCostosBE)

@@ -116,6 +116,7 @@ Public Class LiquidacionTests
         Assert.Equal("TSD-001", Assert.Throws(Of Exception)(Sub() Dano("PI", "FA", "CA", 1, 1)).Message)
         trm = New PmTasaBE(Today, 4000)
         Assert.Equal("LIQ-002", Assert.Throws(Of Exception)(Sub() Dano("PI", "FA", "XX", 1, 1)).Message)
+        Assert.Equal("LIQ-002", Assert.Throws(Of Exception)(Sub() Dano("XX", "FA", "CA", 1, 1)).Message)
     End Sub
 
     <Fact>
