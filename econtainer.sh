@@ -18,24 +18,24 @@ $SUDO mkdir -p "/Program Files/Power Tools"
 $SUDO cp stubs/PrintTools/bin/Debug/net48/PrintTool.exe "/Program Files/Power Tools/BTPrint.exe"
 $SUDO cp stubs/PrintTools/bin/Debug/net48/PrintTool.exe "/Program Files/Power Tools/IrDAPrintCE.exe"
 
-display() {
-    if [ -z "${DISPLAY:-}" ]; then
-        Xvfb :57 -screen 0 800x600x24 >/dev/null 2>&1 &
-        export DISPLAY=:57
-        sleep 1
-    fi
-}
-
 case "${1:-start}" in
     test)
-        display
-        dotnet test -nologo tests/Econtainer.Tests/Econtainer.Tests.vbproj
+        if [ -z "${DISPLAY:-}" ]; then
+            xvfb-run -a -s "-screen 0 800x600x24 -noreset" dotnet test -nologo tests/Econtainer.Tests/Econtainer.Tests.vbproj
+        else
+            dotnet test -nologo tests/Econtainer.Tests/Econtainer.Tests.vbproj
+        fi
         ;;
     start)
-        display
+        pids=""
+        trap 'kill $pids 2>/dev/null || true' EXIT
+        if [ -z "${DISPLAY:-}" ]; then
+            Xvfb :57 -screen 0 800x600x24 -noreset >/dev/null 2>&1 &
+            pids="$!"
+            export DISPLAY=:57
+        fi
         mono stubs/Server/bin/Debug/net48/EcontainerServer.exe 8089 &
-        server=$!
-        trap 'kill $server 2>/dev/null || true' EXIT
+        pids="$pids $!"
         sleep 1
         cd src/bin/Debug/net48
         http_proxy=http://127.0.0.1:8089 mono Econtainer.exe
