@@ -1,5 +1,3 @@
-Imports Econtainer.WRSincronizacion
-
 ''' <summary>
 ''' Damages picked on the 3D container (frmContainer3D) and described and priced in frmDamage. Taps are
 ''' in the picture's coordinates, on the view the screen first shows (door end, right side and roof).
@@ -40,18 +38,10 @@ Public Class Contenedor3DTests
 
     <Fact>
     Public Sub DanoDeUnPanelSeLiquidaYSeAgrega()
-        Using s As New ServidorCentral()
-            Dim ws As New Sincronizacion()
-            Dim sync As New ServiceSincronizacion
-            Dim barra As New ProgressBar With {.Maximum = 10000}
-            sync.sincronizarElementos(ws.consultarElementos("jperez", "T1"), barra)
-            sync.sincronizarDanos(ws.consultarDanos("jperez", "T1"), barra)
-            sync.sincronizarReparaciones(ws.consultarReparaciones("jperez", "T1"), barra)
-            sync.sincronizarUbicaciones(ws.consultarUbicaciones("jperez", "T1"), barra)
-            sync.sincronizarDetalleTablaZip(ws.consultarDetalleTablaCostos(1, "jperez", "T1"), barra)
-        End Using
-        Call New ServiceInspecciones().consultarTablas()
         sucursalActual = New PmSucursalBE(1, "Cartagena")
+        Using s As New ServidorCentral()
+            Sincronizar()
+        End Using
         valorHoraHombre = 32000
         trm = New PmTasaBE(Today, 4000)
         inspeccion.guia.naviera = New NvNavieraBE(1, "Naviera del Caribe", 10)

@@ -30,6 +30,18 @@ Public Module Entorno
         trm = Nothing
     End Sub
 
+    ''' <summary>
+    ''' The catalogues of the central server in the local database, through the Sync screen as a user runs
+    ''' it: for sucursalActual when a user is logged in, else for the branch chosen on frmIndex.
+    ''' </summary>
+    Public Sub Sincronizar()
+        If _frmIndex Is Nothing Then _frmIndex = New frmIndex
+        If _frmSync Is Nothing Then _frmSync = New Sync
+        _frmSync.Initialize()
+        _frmSync.Show()
+        _frmSync.MISincronizar.PerformClick()
+    End Sub
+
     ''' <summary>The repository's folder, found upwards from the test assembly's folder (the runner loads a shadow copy).</summary>
     Public Function Raiz() As String
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory

@@ -81,24 +81,6 @@ End Class
 ''' </summary>
 Public Module Inicio
 
-    ''' <summary>The catalogues a login and a stored inspection need, from the server as Sync loads them.</summary>
-    Public Sub Sincronizar()
-        Dim ws As New WRSincronizacion.Sincronizacion
-        Dim es As New ServiceSincronizacion
-        Dim barra As New ProgressBar With {.Maximum = 10000}
-        Dim u As String = "sync", t As String = Device.SerialNumber
-        es.eliminarSucursales() : es.sincronizarSucursales(ws.consultarSucursales(u, t), barra)
-        es.eliminarPatios() : es.sincronizarPatios(ws.consultarPatios(u, t), barra)
-        es.eliminarUsuarios() : es.sincronizarUsuarios(ws.consultarUsuarios(u, t), barra)
-        es.eliminarNavieras() : es.sincronizarNavieras(ws.consultarNavieras(1, u, t), barra)
-        es.eliminarTransportadoras() : es.sincronizarTransportadoras(ws.consultarTransportadoras(u, t), barra)
-        es.eliminarTipoContenedores() : es.sincronizarTipoContenedores(ws.consultarTiposContenedor(u, t), barra)
-        es.eliminarMateriales() : es.sincronizarMateriales(ws.consultarMateriales(u, t), barra)
-        es.eliminarEstadosFisicos() : es.sincronizarEstadosFisicos(ws.consultarEstadosFisicos(u, t), barra)
-        es.eliminarTipoMovimientos() : es.sincronizarTipoMovimientos(ws.consultarTiposMovimiento(u, t), barra)
-        es.eliminarClaseMovimientos() : es.sincronizarClaseMovimientos(ws.consultarClasesMovimiento(u, t), barra)
-    End Sub
-
     ''' <summary>Logs in on the start screen with the branch of that id and its first yard.</summary>
     Public Sub Ingresar(ByVal user As String, ByVal clave As String, ByVal idSucursal As Integer)
         If _frmIndex Is Nothing Then _frmIndex = New frmIndex

@@ -15,25 +15,8 @@ Public Class InspeccionTests
 
     ''' <summary>The catalogues of branch 1 from the central server, loaded as at log-in.</summary>
     Private Sub Catalogos()
-        Dim ws As New WRSincronizacion.Sincronizacion
-        Dim s As New ServiceSincronizacion
-        Dim p As New ProgressBar With {.Maximum = 100000}
-        Dim u As String = usuario.usuario
-        Dim t As String = Device.SerialNumber
-        s.sincronizarNavieras(ws.consultarNavieras(1, u, t), p)
-        s.sincronizarTransportadoras(ws.consultarTransportadoras(u, t), p)
-        s.sincronizarElementos(ws.consultarElementos(u, t), p)
-        s.sincronizarDanos(ws.consultarDanos(u, t), p)
-        s.sincronizarReparaciones(ws.consultarReparaciones(u, t), p)
-        s.sincronizarTipoContenedores(ws.consultarTiposContenedor(u, t), p)
-        s.sincronizarEstadosFisicos(ws.consultarEstadosFisicos(u, t), p)
-        s.sincronizarMateriales(ws.consultarMateriales(u, t), p)
-        s.sincronizarTipoMovimientos(ws.consultarTiposMovimiento(u, t), p)
-        s.sincronizarClaseMovimientos(ws.consultarClasesMovimiento(u, t), p)
-        s.sincronizarServiciosHoraHombre(ws.consultarServiciosHoraHombre(1, u, t), p)
+        Sincronizar()
         trm = New ServiceWeb().consultarTrm(Device.fecha.ToString("yyyy-MM-dd"))
-        Dim servicio As New ServiceInspecciones
-        servicio.consultarTablas()
     End Sub
 
     Private Function Consultar(ByVal sigla As String, ByVal numero As String, ByVal digito As String) As frmInspeccion

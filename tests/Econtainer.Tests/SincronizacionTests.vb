@@ -20,12 +20,6 @@ Public Class SincronizacionTests
         If _frmSync Is Nothing Then _frmSync = New Sync
     End Sub
 
-    Private Sub Sincronizar()
-        _frmSync.Initialize()
-        _frmSync.Show()
-        _frmSync.MISincronizar.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub SincronizacionLlenaLaBaseYElUsuarioEntra()
         Using s As New ServidorCentral(), d As New Dialogos()
