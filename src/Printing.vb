@@ -42,6 +42,21 @@ Module Printing
     End Function
 
     ''' <summary>
+    ''' Prints the inspection's note on the default printer with that printer's driver; False when no
+    ''' printer is the default.
+    ''' </summary>
+    Public Function ImprimirInspeccion(ByVal o As IpInspeccionBE, ByVal copias As Integer) As Boolean
+        Dim impresora As PmImpresoraBE = New ServiceMantenimiento().consultarImpresoraPredeterminada()
+        If impresora Is Nothing Then Return False
+        If impresora.driver = Driver.Honeywell Then
+            Call New HoneywellPrinter(impresora.PageWidth, impresora.tipoPuerto).print(o, copias)
+        ElseIf impresora.driver = Driver.PrinterASCII Then
+            Call New CFPrinterASCII(impresora.PageWidth, impresora.puerto).Print(o, copias)
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
     ''' A line of ancho times caracter, without a line break.
     ''' </summary>
     Public Function GetLine(ByVal caracter As Char, ByVal ancho As Integer) As String

@@ -249,19 +249,9 @@ Public Class frmInspeccion
 
     Private Sub Imprimir(ByVal o As IpInspeccionBE)
         Try
-            Dim impresora As PmImpresoraBE = New ServiceMantenimiento().consultarImpresoraPredeterminada()
-            If impresora Is Nothing Then
+            If Not Printing.ImprimirInspeccion(o, COPIAS) Then
                 MessageBox.Show("No hay impresora predeterminada, la inspeccion se guardo sin imprimir", "BRIVIVIA", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-                Exit Sub
             End If
-            Select Case impresora.driver
-                Case Printing.Driver.Honeywell
-                    Dim printer As New HoneywellPrinter(impresora.PageWidth, impresora.tipoPuerto)
-                    printer.print(o, COPIAS)
-                Case Printing.Driver.PrinterASCII
-                    Dim printer As New CFPrinterASCII(impresora.PageWidth, impresora.puerto)
-                    printer.Print(o, COPIAS)
-            End Select
         Catch ex As Exception
             Excepciones.Show(ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try

@@ -5,7 +5,6 @@
 Public Class frmInspeccionesRealizadas
 
     Private srInspecciones As New ServiceInspecciones
-    Private srMantenimiento As New ServiceMantenimiento
 
     Public Sub New()
         MyBase.New()
@@ -55,15 +54,8 @@ Public Class frmInspeccionesRealizadas
         If item Is Nothing Then Exit Sub
         Try
             Cursor.Current = Cursors.WaitCursor
-            Dim printer As PmImpresoraBE = srMantenimiento.consultarImpresoraPredeterminada()
-            If printer Is Nothing Then
+            If Not Printing.ImprimirInspeccion(item.ValueItem, 1) Then
                 MessageBox.Show("No hay una impresora predeterminada", "BRIVIVIA", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-            ElseIf printer.driver = Printing.Driver.Honeywell Then
-                Dim hp As New HoneywellPrinter(printer.PageWidth, printer.tipoPuerto)
-                hp.print(item.ValueItem, 1)
-            ElseIf printer.driver = Printing.Driver.PrinterASCII Then
-                Dim cp As New CFPrinterASCII(printer.PageWidth, printer.puerto)
-                cp.Print(item.ValueItem, 1)
             End If
         Catch ex As Exception
             Excepciones.Show(ex.Message, MessageBoxButtons.OK, MessageBoxIcon.Error)
