@@ -395,7 +395,7 @@ Public Class IpGuiaDao
             command.Parameters.Add(New SqlCeParameter("@TASA", Data.SqlDbType.Float))
             command.Parameters("@TASA").Value = guia.tasa
 
-            command.Parameters.Add(New SqlCeParameter("@TOTAL_HORAS_HOMBRE", Data.SqlDbType.Int))
+            command.Parameters.Add(New SqlCeParameter("@TOTAL_HORAS_HOMBRE", Data.SqlDbType.Float))
             command.Parameters("@TOTAL_HORAS_HOMBRE").Value = guia.tiempoTotalHorasHombre
 
             command.Parameters.Add(New SqlCeParameter("@VALOR_TOTAL_HORAS_HOMBRE", Data.SqlDbType.Float))

@@ -42,6 +42,7 @@ Public Class frmInspeccion
         inspeccion.inspector = usuario.nombre
         inspeccion.guia.fechaInspeccion = Device.fecha
         inspeccion.guia.estado = "W"
+        inspeccion.guia.precinto = ""
     End Sub
 
     Private Sub Nueva()
@@ -66,6 +67,8 @@ Public Class frmInspeccion
         CmbOxidacion.ValueMember = "codigo"
         If CmbFullEmpty.Items.Count = 0 Then CmbFullEmpty.Items.AddRange(New Object() {"Lleno", "Vacio"})
         For Each c As ComboBox In New ComboBox() {CmbTipoContenedor, CmbMaterial, CmbTipoMovimiento, CmbEstadoFisico, CmbOxidacion, CmbFullEmpty}
+            ' Under Mono the first -1 moves a bound list to its first row, which selects it again.
+            c.SelectedIndex = -1
             c.SelectedIndex = -1
         Next
         MostrarGuia()
@@ -118,10 +121,11 @@ Public Class frmInspeccion
         g.tipoInspeccion = c.tipoInspeccion
         g.numeroContrato = If(String.IsNullOrEmpty(c.contrato), c.id, c.contrato)
         If c.tipoInspeccion = "R" Then g.idDocumento = CLng(c.id)
-        g.bl = c.blContrato
-        g.cedulaConductor = c.cedulaConductor
-        g.nombreConductor = c.nombreConductor
-        g.placa = c.placa
+        ' Texts the contract lacks are kept empty: IpGuiaDao reads these columns back with CStr.
+        g.bl = If(c.blContrato, "")
+        g.cedulaConductor = If(c.cedulaConductor, "")
+        g.nombreConductor = If(c.nombreConductor, "")
+        g.placa = If(c.placa, "")
         If trm IsNot Nothing Then g.tasa = trm.valor
 
         g.contenedor.sigla = sigla
@@ -229,7 +233,7 @@ Public Class frmInspeccion
             For Each r As IpDetalleGuiaBE In inspeccion.detalleGuia
                 If r.cargo = "U" Then
                     g.tiempoTotalHorasHombre += r.tiempoHoraHombre
-                    g.valorTotalHorasHombre += r.tiempoHoraHombre * r.valorHoraHombre
+                    g.valorTotalHorasHombre += r.valorHoraHombre
                     g.valorTotalMaterial += r.valorMaterial
                     g.valorSubtotal += r.valorReparacion + r.sobrecargo
                 End If

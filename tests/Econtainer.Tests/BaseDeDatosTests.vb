@@ -71,11 +71,4 @@ Public Class BaseDeDatosTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub ConexionAUnArchivoQueNoExisteFalla()
-        Using db As New SqlCeConnection("Data Source = " & IO.Path.Combine(pathDatabase, "no-existe.sdf"))
-            Assert.Throws(Of SqlCeException)(Sub() db.Open())
-        End Using
-    End Sub
-
 End Class

@@ -103,6 +103,7 @@ Public Class ConfiguracionTests
         File.Delete(salida)
         Assert.Contains("PrintASCII, port COM1:, width 48", texto)
         Assert.Contains("Test page", texto.Substring(texto.IndexOf("BTPrint")))
+        Assert.Contains(New String("-"c, 32) & vbCrLf & "Date: ", texto)
     End Sub
 
     <Fact>

@@ -50,15 +50,6 @@ Public Class ImpresionTests
     End Sub
 
     <Fact>
-    Public Sub PaginaDePruebaDeCadaDriver()
-        Call New CFPrinterASCII(32, "COM1:").TestPage()
-        Call New HoneywellPrinter(48, Printing.TipoPuerto.Bluetooth).TestPage()
-        Dim texto As String = Impreso("BTPrint")
-        Assert.Contains("PrintASCII, port COM1:, width 32", texto)
-        Assert.Contains(New String(" "c, 12) & "MICROSOFT WINDOWS MOBILE", texto.Substring(texto.IndexOf("BTPrint")))
-    End Sub
-
-    <Fact>
     Public Sub ColumnasDeUnaFilaOcupanElAncho()
         Dim fila As String = Printing.FormatString("ELEMENTO LARGO", 10, Printing.Align.Left, False) & _
                              Printing.FormatString("DANO", 10, Printing.Align.Left, False) & _

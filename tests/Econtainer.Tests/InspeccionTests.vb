@@ -67,9 +67,18 @@ Public Class InspeccionTests
 
             f.CmbEstadoFisico.SelectedValue = 2
             f.CmbFullEmpty.SelectedIndex = 1
-            f.CmbOxidacion.SelectedIndex = 0
+            f.CmbOxidacion.SelectedIndex = 1
             f.MISiguiente.PerformClick()
             Assert.True(_frmContainer3D.Visible)
+            ' A wall panel of 60 x 50 takes two man-hours at 32000.
+            _frmContainer3D.MIGirar.PerformClick()
+            _container.Mouse_Click(New MouseEventArgs(MouseButtons.Left, 1, 170, 150, 0), _frmContainer3D.ContextMenuElementos)
+            _frmContainer3D.ContextMenuElementos.MenuItems.Cast(Of MenuItem)().First(Function(i) i.Text = "PN Panel").PerformClick()
+            _frmDamage.CmbDanio.SelectedItem = "AB Abollado"
+            _frmDamage.CmbReparacion.SelectedItem = "EN Enderezar"
+            _frmDamage.TxtDimInferior.Text = "50"
+            _frmDamage.TxtDimSuperior.Text = "60"
+            _frmDamage.MIAceptar.PerformClick()
             _frmContainer3D.Hide()
             f.MIGuardar.PerformClick()
 
@@ -77,10 +86,22 @@ Public Class InspeccionTests
             Assert.NotEqual(0, hecha.guia.idGuia)
             Assert.NotSame(hecha, inspeccion)
             Assert.Contains("Contenedor: TCLU100001-9", IO.File.ReadAllText(impreso))
+            For Each c As ComboBox In New ComboBox() {f.CmbTipoContenedor, f.CmbMaterial, f.CmbTipoMovimiento, f.CmbEstadoFisico, f.CmbOxidacion, f.CmbFullEmpty}
+                Assert.Equal(-1, c.SelectedIndex)
+            Next
             Dim servicio As New ServiceInspecciones
             servicio.EnviarInspecciones()
             Assert.Equal("S", hecha.guia.estado)
             Assert.Contains("numeroContrato=""CT-1001""", s.Guardado())
+
+            ' Saved without Info Adicional, it is loaded again at the next login with its labour total.
+            listaInspecciones.Clear()
+            Ingresar("jperez", "1111", 1)
+            _Jobs.daemon.Enabled = False
+            _Jobs.updateJob.Enabled = False
+            Dim cargada As IpInspeccionBE = Assert.Single(listaInspecciones)
+            Assert.Equal(hecha.guia.idGuia, cargada.guia.idGuia)
+            Assert.Equal(64000.0, cargada.guia.valorTotalHorasHombre)
             IO.File.Delete(impreso)
         End Using
     End Sub
