@@ -271,18 +271,14 @@ Public Class IpDetalleGuiaDao
         ' Q is substituted only when the formula has no R. A formula containing both keeps its Q.
         If (InStr(1, formulaHH, "Q") <> 0) And (InStr(1, formulaHH, "R") = 0) Then
             If r.dimInferior <> 1 Then
-                MessageBox.Show("Daño liquidado en unidades, dimension inferior debe ser 1", "Daños", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-                ' This exit shows a message instead of throwing, so r keeps algoritmo = 8 and any
-                ' values set before this point.
-                Return
+                Throw New Exception("LIQ-003")
             End If
             formulaHH = Replace(formulaHH, "Q", r.dimInferior)
         End If
 
         If (InStr(1, formulaHM, "Q") <> 0) And (InStr(1, formulaHM, "R") = 0) Then
             If r.dimInferior <> 1 Then
-                MessageBox.Show("Daño liquidado en unidades, dimension inferior debe ser 1", "Daños", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-                Return
+                Throw New Exception("LIQ-003")
             End If
             formulaHM = Replace(formulaHM, "Q", r.dimInferior)
         End If
@@ -307,8 +303,7 @@ Public Class IpDetalleGuiaDao
         ' cap.
         If l(0).maxHH <> Nothing Then
             If r.tiempoHoraHombre > l(0).maxHH Then
-                MessageBox.Show("Horas hombre excede el valor máximo", "Daños", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-                Return
+                Throw New Exception("LIQ-004")
             End If
         End If
 
@@ -320,8 +315,7 @@ Public Class IpDetalleGuiaDao
             ' The material value is already converted by _trm, so the cap is converted the same
             ' way before comparing.
             If r.valorMaterial > l(0).maxVM * _trm Then
-                MessageBox.Show("Valor del material excede la cantidad máxima", "Daños", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-                Return
+                Throw New Exception("LIQ-004")
             End If
         End If
 

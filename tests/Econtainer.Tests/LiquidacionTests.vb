@@ -92,16 +92,10 @@ Public Class LiquidacionTests
 
     <Fact>
     Public Sub PorFormula()
-        Dim r As IpDetalleGuiaBE
-        Using d As New Dialogos
-            ' A = (60/30) * (90/30) = 6 m2: 12.5 hours pass the maximum of 6 and the damage is not priced.
-            r = Dano("WF", "RO", "SO", 60, 90)
-            Assert.Equal({"Horas hombre excede el valor máximo"}, d.Textos)
-        End Using
+        ' A = (60/30) * (90/30) = 6 m2: 12.5 hours pass the maximum of 6 and the damage is refused.
+        Assert.Equal("LIQ-004", Assert.Throws(Of Exception)(Sub() Dano("WF", "RO", "SO", 60, 90)).Message)
+        Dim r As IpDetalleGuiaBE = Dano("WF", "RO", "SO", 30, 60)
         Assert.Equal(8, r.algoritmo)
-        Assert.Equal(12.5, r.tiempoHoraHombre)
-        Assert.Equal(0.0, r.valorReparacion)
-        r = Dano("WF", "RO", "SO", 30, 60)
         Assert.Equal(4.5, r.tiempoHoraHombre)
         Assert.Equal(41000.0, r.valorMaterial)
         Assert.Equal(185000.0, r.valorReparacion)
