@@ -76,6 +76,7 @@ Module Excepciones
         HTExc.Add("WebException", "Servidor no disponible")
         HTExc.Add("Could not establish connection to network", "No se pudo establecer comunicacion GPRS")
         HTExc.Add("Unable to connect to the remote server", "No se pudo establecer conexion con el servidor")
+        HTExc.Add("ConnectFailure", "No se pudo establecer conexion con el servidor")
         HTExc.Add("Unable to read data from the transport connection", "No se pudo transferir datos de la conexion")
         HTExc.Add("(404) Not Found", "Actualizacion no disponible")
         HTExc.Add("UnauthorizedAccessException", "Acceso Denegado - El recurso puede estar siendo usado o es de solo lectura")

@@ -17,9 +17,15 @@ Public Class JobsTests
             Dim inspeccion As IpInspeccionBE = InspeccionEnEspera()
             Call New ServiceInspecciones().guardarInspeccion(inspeccion)
             listaInspecciones.Add(inspeccion)
-            queueMessages.Enqueue(New _Definitions.Message("prueba del daemon"))
-
             _Jobs.daemon.Interval = 100
+
+            ' The server unreachable for more than three ticks: the inspection waits and is sent once it is back.
+            Dim enLinea As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+            Call New ServidorCentral().Dispose()
+            Dialogos.Esperar(1000)
+            Assert.Equal("W", inspeccion.guia.estado)
+            Net.WebRequest.DefaultWebProxy = enLinea
+            queueMessages.Enqueue(New _Definitions.Message("prueba del daemon"))
             Esperar(Function() queueMessages.Count = 0 And inspeccion.guia.estado = "S")
             Assert.Equal("S", inspeccion.guia.estado)
             Assert.Contains("TCLU", s.Guardado())

@@ -100,9 +100,9 @@ Public Class SincronizacionTests
 
         Using d As New Dialogos()
             Sincronizar()
-            Assert.Equal({"EXCEPCION NO DEFINIDA, DESEA ENVIAR MENSAJE DE ERROR?"}, d.Textos)
+            Assert.Equal({"No se pudo establecer conexion con el servidor"}, d.Textos)
         End Using
-        Assert.Single(queueMessages)
+        Assert.Empty(queueMessages)
         Assert.Equal("Cartagena", servicio.consultarSucursales().Single().nombre)
     End Sub
 
