@@ -11,6 +11,8 @@ Public Class InspeccionTests
         patioActual = New PmPatioBE(11, "Patio Mamonal", "I", 1)
         Device.fecha = Now
         inspeccion = New IpInspeccionBE
+        _frmContainer3D = Nothing
+        _container = Nothing
     End Sub
 
     ''' <summary>The catalogues of branch 1 from the central server, loaded as at log-in.</summary>
