@@ -21,18 +21,19 @@ Public Class Contenedor3DTests
         pantalla.Initialize()
     End Sub
 
-    ''' <summary>The entries a tap at x, y puts in the screen's menu.</summary>
-    Private Function Tocar(ByVal x As Integer, ByVal y As Integer) As List(Of String)
-        _container.Mouse_Click(New MouseEventArgs(MouseButtons.Left, 1, x, y, 0), pantalla.ContextMenuElementos)
-        Return pantalla.ContextMenuElementos.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text).ToList()
+    ''' <summary>The entries a tap at x, y puts in the 3D screen's menu.</summary>
+    Public Shared Function Tocar(ByVal x As Integer, ByVal y As Integer) As List(Of String)
+        _container.Mouse_Click(New MouseEventArgs(MouseButtons.Left, 1, x, y, 0), _frmContainer3D.ContextMenuElementos)
+        Return _frmContainer3D.ContextMenuElementos.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text).ToList()
     End Function
 
-    Private Sub Describir(ByVal dano As String, ByVal reparacion As String)
-        pantalla.ContextMenuElementos.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = "PN Panel").PerformClick()
+    ''' <summary>The panel of the last tap described in frmDamage and accepted.</summary>
+    Public Shared Sub Describir(ByVal dano As String, ByVal reparacion As String, ByVal inferior As String, ByVal superior As String)
+        _frmContainer3D.ContextMenuElementos.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = "PN Panel").PerformClick()
         _frmDamage.CmbDanio.SelectedItem = dano
         _frmDamage.CmbReparacion.SelectedItem = reparacion
-        _frmDamage.TxtDimInferior.Text = "30"
-        _frmDamage.TxtDimSuperior.Text = "40"
+        _frmDamage.TxtDimInferior.Text = inferior
+        _frmDamage.TxtDimSuperior.Text = superior
         _frmDamage.MIAceptar.PerformClick()
     End Sub
 
@@ -50,7 +51,7 @@ Public Class Contenedor3DTests
 
         Using d As New Dialogos
             Assert.Contains("PN Panel", Tocar(170, 150))
-            Describir("AB Abollado", "EN Enderezar")
+            Describir("AB Abollado", "EN Enderezar", "30", "40")
             Assert.Empty(d.Textos)
             Assert.False(_frmDamage.Visible)
             Dim r As IpDetalleGuiaBE = Assert.Single(inspeccion.detalleGuia)
@@ -63,7 +64,7 @@ Public Class Contenedor3DTests
             Assert.Equal(32000.0, r.valorReparacion)
 
             Tocar(170, 150)
-            Describir("AB Abollado", "CA Cambiar")
+            Describir("AB Abollado", "CA Cambiar", "30", "40")
             Assert.Equal({"No se encuentra la reparacion parametrizada"}, d.Textos)
             Assert.Single(inspeccion.detalleGuia)
             Assert.True(_frmDamage.Visible)

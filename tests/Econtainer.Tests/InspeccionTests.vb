@@ -74,13 +74,8 @@ Public Class InspeccionTests
             Assert.True(_frmContainer3D.Visible)
             ' A wall panel of 60 x 50 takes two man-hours at 32000.
             _frmContainer3D.MIGirar.PerformClick()
-            _container.Mouse_Click(New MouseEventArgs(MouseButtons.Left, 1, 170, 150, 0), _frmContainer3D.ContextMenuElementos)
-            _frmContainer3D.ContextMenuElementos.MenuItems.Cast(Of MenuItem)().First(Function(i) i.Text = "PN Panel").PerformClick()
-            _frmDamage.CmbDanio.SelectedItem = "AB Abollado"
-            _frmDamage.CmbReparacion.SelectedItem = "EN Enderezar"
-            _frmDamage.TxtDimInferior.Text = "50"
-            _frmDamage.TxtDimSuperior.Text = "60"
-            _frmDamage.MIAceptar.PerformClick()
+            Contenedor3DTests.Tocar(170, 150)
+            Contenedor3DTests.Describir("AB Abollado", "EN Enderezar", "50", "60")
             _frmContainer3D.Hide()
             f.MIGuardar.PerformClick()
 
