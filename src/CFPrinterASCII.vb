@@ -174,7 +174,7 @@ Public Class CFPrinterASCII
                     If GlobalTotal > 0.0 And conGT Then
                         detalle &= "$ " & GlobalTotal.ToString("##,##.##")
                     Else
-                        detalle &= "$ 0,00"
+                        detalle &= "$ 0.00"
                     End If
                 End If
                 ' When elementos is true detalle stays empty, and an empty line is still added.

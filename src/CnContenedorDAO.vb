@@ -78,10 +78,11 @@ Public Class CnContenedorDao
     ''' Highest existing ID_CONTENEDOR plus one, or 1 when the table is empty. Example: ids 3, 7 and
     ''' 12 give 13. Gaps left by deletes are never reused.
     ''' </summary>
-    Private Function GetNextId(ByRef connection As SqlCeConnection) As Integer
+    Private Function GetNextId(ByRef connection As SqlCeConnection, ByRef transaction As SqlCeTransaction) As Integer
         Try
             Dim llSql As String = String.Format("SELECT * FROM CN_CONTENEDOR ORDER BY ID_CONTENEDOR DESC")
             Dim loCommand As New SqlCeCommand(llSql, connection)
+            loCommand.Transaction = transaction
             Dim loDr As SqlCeDataReader = loCommand.ExecuteReader
 
             Dim llId As Integer = 1
@@ -115,7 +116,7 @@ Public Class CnContenedorDao
             ' The id is set here rather than by the database, so the value returned after the
             ' insert is the one just written.
             loCommand.Parameters.Add(New SqlCeParameter("@ID_CONTENEDOR", SqlDbType.Int))
-            loCommand.Parameters("@ID_CONTENEDOR").Value = GetNextId(connection)
+            loCommand.Parameters("@ID_CONTENEDOR").Value = GetNextId(connection, transaction)
             Debug.WriteLine("ID_CONTENEDOR: " & loCommand.Parameters("@ID_CONTENEDOR").Value)
 
             loCommand.Parameters.Add(New SqlCeParameter("@SIGLA", SqlDbType.NVarChar))

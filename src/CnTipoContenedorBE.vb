@@ -30,6 +30,7 @@ Public Class CnTipoContenedorBE
         End Get
         Set(ByVal value As String)
             _tipo = value
+            _tipoTamano = _tipo + _tamano.ToString
         End Set
     End Property
 
@@ -39,6 +40,7 @@ Public Class CnTipoContenedorBE
         End Get
         Set(ByVal value As Integer)
             _tamano = value
+            _tipoTamano = _tipo + _tamano.ToString
         End Set
     End Property
 

@@ -68,7 +68,7 @@ Module ContainerPoints
         P(31) = New Container.Point(Width / 2 - R, -Height / 2 + D, -Depth / 2)
         P(32) = New Container.Point(Width / 2, -Height / 2 + D, -Depth / 2)
         P(33) = New Container.Point(Width / 2 - R, -Height / 2, -Depth / 2 + R)
-        P(34) = New Container.Point(Width / 2 - R, -Height / 2 + R, -Depth / 2 + R)
+        P(34) = New Container.Point(Width / 2 - R, -Height / 2 + D, -Depth / 2 + R)
         P(35) = New Container.Point(Width / 2, -Height / 2 + D, -Depth / 2 + R)
         P(36) = New Container.Point(Width / 2, -Height / 2, -Depth / 2 + R)
 

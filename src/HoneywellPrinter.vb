@@ -71,8 +71,8 @@ Public Class HoneywellPrinter
 
 
                 sw.WriteLine(str)
-                Diagnostics.Process.Start(exe, file)
             End Using
+            Diagnostics.Process.Start(exe, file)
         Catch ex As Exception
             ' Only errors whose message contains "Win32Exception" show the printer warning. All
             ' other errors are thrown again to the caller.
@@ -193,7 +193,7 @@ Public Class HoneywellPrinter
                     If total > 0 And precioCargado Then
                         str &= "$ " & total.ToString("##,##.##") & vbCrLf
                     Else
-                        str &= "$ 0,00" & vbCrLf
+                        str &= "$ 0.00" & vbCrLf
                     End If
                 End If
             End If

@@ -74,6 +74,10 @@ Public Class ImageButton : Inherits Control
 
         Try
 
+            If _M_bmpOffscreen IsNot Nothing AndAlso _M_bmpOffscreen.Size <> Me.ClientSize Then
+                _M_bmpOffscreen.Dispose()
+                _M_bmpOffscreen = Nothing
+            End If
             If _M_bmpOffscreen Is Nothing Then _M_bmpOffscreen = New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height)
 
             Using g As Graphics = Graphics.FromImage(_M_bmpOffscreen)
@@ -88,6 +92,7 @@ Public Class ImageButton : Inherits Control
                 Dim bg As Brush = New SolidBrush(Parent.BackColor)
                 If _BPushed = True Then r.Location = New Point(r.Location.X + 1, r.Location.Y + 1)
                 g.FillRectangle(bg, r)
+                bg.Dispose()
 
                 Dim image As Image
                 If Enabled = True Then
@@ -197,15 +202,16 @@ Public Class ImageButton : Inherits Control
                     Else
                         g.DrawString(_Caption, f, fc, xT + 1, yT + 1)
                     End If
+                    fc.Dispose()
 
                 End If
 
                 If _BPushed Then Focus()
 
                 If Me.Border And Me.Focused Then
-                    g.DrawRectangle(New Pen(Color.Black), r)
+                    g.DrawRectangle(Pens.Black, r)
                 Else
-                    g.DrawRectangle(New Pen(Color.White), r)
+                    g.DrawRectangle(Pens.White, r)
                 End If
 
                 e.Graphics.DrawImage(_M_bmpOffscreen, 0, 0)
@@ -229,10 +235,13 @@ Public Class ImageButton : Inherits Control
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         _BPushed = True
         Invalidate()
+        MyBase.OnMouseDown(e)
     End Sub
 
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
         _BPushed = False
+        Invalidate()
+        MyBase.OnMouseUp(e)
     End Sub
 
     ' The border shows the focused button, so a change of focus paints it again.
@@ -247,11 +256,17 @@ Public Class ImageButton : Inherits Control
     End Sub
 
     Public Sub Me_OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        If e.KeyCode = Windows.Forms.Keys.Enter Then _BPushed = True
+        If e.KeyCode = Windows.Forms.Keys.Enter Then
+            _BPushed = True
+            Invalidate()
+        End If
     End Sub
 
     Public Sub Me_OnKeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
-        If e.KeyCode = Windows.Forms.Keys.Enter And Me.Focused Then _BPushed = False
+        If e.KeyCode = Windows.Forms.Keys.Enter And Me.Focused Then
+            _BPushed = False
+            Invalidate()
+        End If
     End Sub
 
 #End Region
@@ -268,8 +283,9 @@ Public Class ImageButton : Inherits Control
     End Property
 
     Private Function BackgroundImageColor(ByVal _image As Image) As Color
-        Dim BMP As New Bitmap(_image)
-        Return BMP.GetPixel(0, 0)
+        Using BMP As New Bitmap(_image)
+            Return BMP.GetPixel(0, 0)
+        End Using
     End Function
 
     Public Property ImageEnable() As Image

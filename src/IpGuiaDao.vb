@@ -231,6 +231,7 @@ Public Class IpGuiaDao
         Try
             Dim sql As String = "DELETE FROM IP_GUIA WHERE ID_GUIA = @ID_GUIA"
             Dim command As New SqlCeCommand(sql, connection)
+            command.Transaction = transaction
             command.Parameters.Add(New SqlCeParameter("@ID_GUIA", Data.SqlDbType.Int))
             command.Parameters("@ID_GUIA").Value = idGuia
             Return command.ExecuteNonQuery()
@@ -264,10 +265,11 @@ Public Class IpGuiaDao
     ''' This returns the highest ID_GUIA plus one, or 1 when the table has no rows. It always reads
     ''' at most the first row of the descending result.
     ''' </summary>
-    Private Function GetNextId(ByRef connection As SqlCeConnection) As Integer
+    Private Function GetNextId(ByRef connection As SqlCeConnection, ByRef transaction As SqlCeTransaction) As Integer
         Try
             Dim sql As String = String.Format("SELECT * FROM IP_GUIA ORDER BY ID_GUIA DESC")
             Dim command As New SqlCeCommand(sql, connection)
+            command.Transaction = transaction
             Dim id As Integer
             Dim reader As SqlCeDataReader = command.ExecuteReader()
             id = 1
@@ -302,7 +304,7 @@ Public Class IpGuiaDao
             ' The new key is computed here, before the insert, from the highest ID_GUIA already
             ' stored. For example, if the highest stored key is 41, the new record gets 42. If the
             ' table is empty, it gets 1.
-            command.Parameters("@ID_GUIA").Value = GetNextId(connection)
+            command.Parameters("@ID_GUIA").Value = GetNextId(connection, transaction)
 
             command.Parameters.Add(New SqlCeParameter("@ID_DOCUMENTO", Data.SqlDbType.Int))
             command.Parameters("@ID_DOCUMENTO").IsNullable = True

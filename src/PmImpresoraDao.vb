@@ -128,9 +128,9 @@ Public Class PmImpresoraDao
     ''' <param name="connection">Open connection</param>
     ''' <param name="transaction">Optional open transaction</param>
     ''' <remarks>Insert a printer object</remarks>
-    Public Sub Create(ByVal o As PmImpresoraBE, _
+    Public Function Create(ByVal o As PmImpresoraBE, _
                             ByRef connection As SqlCeConnection, _
-                            Optional ByRef transaction As SqlCeTransaction = Nothing)
+                            Optional ByRef transaction As SqlCeTransaction = Nothing) As Integer
         Try
             Dim sql As String = String.Format("INSERT INTO PM_IMPRESORAS " & _
                                               "(NOMBRE, DRIVER, TIPO_PUERTO, PUERTO, PAGE_WIDTH, PREDETERMINADA) " & _
@@ -168,13 +168,13 @@ Public Class PmImpresoraDao
             command.Parameters.Add(New SqlCeParameter("@PREDETERMINADA", SqlDbType.NVarChar))
             command.Parameters("@PREDETERMINADA").Value = o.predeterminada
 
-            command.ExecuteNonQuery()
+            Return command.ExecuteNonQuery()
 
         Catch ex As Exception
             Debug.WriteLine("Excepcion en 'PmImpresoraDao.Create'" & vbLf & ex.Message)
             Throw (ex)
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Update a printer object
@@ -183,12 +183,12 @@ Public Class PmImpresoraDao
     ''' <param name="connection">Open connection</param>
     ''' <param name="transaction">Optional open transaction</param>
     ''' <remarks>Update a printer object except the name</remarks>
-    Public Sub Update(ByVal o As PmImpresoraBE, _
+    Public Function Update(ByVal o As PmImpresoraBE, _
                             ByRef connection As SqlCeConnection, _
-                            Optional ByRef transaction As SqlCeTransaction = Nothing)
+                            Optional ByRef transaction As SqlCeTransaction = Nothing) As Integer
         Try
             ' NOMBRE is only the key here and this statement cannot change it. If no row has that
-            ' name, nothing is updated and no error is raised.
+            ' name, nothing is updated, no error is raised and 0 is returned.
             Dim sql As String = String.Format("UPDATE PM_IMPRESORAS " & _
                                               "SET DRIVER=@DRIVER, TIPO_PUERTO=@TIPO_PUERTO, PUERTO=@PUERTO, PAGE_WIDTH=@PAGE_WIDTH," & _
                                               "PREDETERMINADA=@PREDETERMINADA " & _
@@ -206,7 +206,11 @@ Public Class PmImpresoraDao
             command.Parameters("@TIPO_PUERTO").Value = o.tipoPuerto
 
             command.Parameters.Add(New SqlCeParameter("@PUERTO", SqlDbType.NVarChar))
-            command.Parameters("@PUERTO").Value = o.puerto
+            If o.puerto = Nothing Then
+                command.Parameters("@PUERTO").Value = DBNull.Value
+            Else
+                command.Parameters("@PUERTO").Value = o.puerto
+            End If
 
             command.Parameters.Add(New SqlCeParameter("@PAGE_WIDTH", SqlDbType.Int))
             command.Parameters("@PAGE_WIDTH").Value = o.PageWidth
@@ -217,13 +221,13 @@ Public Class PmImpresoraDao
             command.Parameters.Add(New SqlCeParameter("@NOMBRE", SqlDbType.NVarChar))
             command.Parameters("@NOMBRE").Value = o.nombre
 
-            command.ExecuteNonQuery()
+            Return command.ExecuteNonQuery()
 
         Catch ex As Exception
             Debug.WriteLine("Excepcion en 'PmImpresoraDao.Update'" & vbLf & ex.Message)
             Throw (ex)
         End Try
-    End Sub
+    End Function
     Public Function Delete(ByVal nombre As String, _
                                 ByRef connection As SqlCeConnection, _
                                 Optional ByRef transaction As SqlCeTransaction = Nothing) As Integer

@@ -191,6 +191,9 @@ Public Class PmSobrecargoDao
                           "@CODIGO_REPARACION, @TAMANIO, @TIPO, @VALOR, @MONEDA)"
 
                     Dim cmd As New SqlCeCommand(sql, connection)
+                    If (Not (transaction Is Nothing)) Then
+                        cmd.Transaction = transaction
+                    End If
 
                     cmd.Parameters.Add(New SqlCeParameter("@ID_SOBRECARGO", SqlDbType.Int))
                     ' Ids, size and value are trimmed, so "4, 7" yields 4 and 7. The code and type

@@ -67,7 +67,7 @@ Public Class ServiceMantenimiento
             Using cn As SqlCeConnection = New SqlCeConnection(_Definitions.SqlCEDataSource)
                 cn.Open()
 
-                pmImpresoraDao.Update(o, cn, Nothing)
+                Return pmImpresoraDao.Update(o, cn, Nothing)
             End Using
 
         Catch exc As Exception
@@ -96,7 +96,7 @@ Public Class ServiceMantenimiento
             Using cn As SqlCeConnection = New SqlCeConnection(_Definitions.SqlCEDataSource)
                 cn.Open()
 
-                pmImpresoraDao.Create(o, cn, Nothing)
+                Return pmImpresoraDao.Create(o, cn, Nothing)
             End Using
 
         Catch exc As Exception

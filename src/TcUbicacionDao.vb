@@ -111,6 +111,9 @@ Public Class TcUbicacionDao
             Dim sql As String = "SELECT * FROM TC_UBICACION " +
             "WHERE CODIGO_ELEMENTO = @CODIGO_ELEMENTO"
             Dim cmd As New SqlCeCommand(sql, connection)
+            If Not transaction Is Nothing Then
+                cmd.Transaction = transaction
+            End If
             cmd.Parameters.Add(New SqlCeParameter("@CODIGO_ELEMENTO", SqlDbType.NVarChar))
             cmd.Parameters("@CODIGO_ELEMENTO").Value = If(id, String.Empty)
 

@@ -34,7 +34,7 @@ Module _Update
                     Dim file As String
                     While sr.EndOfStream = False
                         file = sr.ReadLine()
-                        If file.Split(";"c).Length > 2 Then
+                        If file.Split(";"c).Length > 3 Then
                             info = New InfoUpdate(file)
                             Exit While
                         End If
@@ -69,16 +69,21 @@ Module _Update
                     Dim fs As New System.IO.FileStream(o.path & o.nombre, IO.FileMode.CreateNew, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
 
                     Dim parcial As Double
+                    ' After a failed read, Retry reads again without writing the chunk a second time.
+                    Dim escrito As Boolean = False
                     While readCount > 0
                         Try
-                            fs.Write(bytes, 0, readCount)
+                            If Not escrito Then fs.Write(bytes, 0, readCount)
+                            escrito = True
                             readCount = stream.Read(bytes, 0, bytes.Length)
+                            escrito = False
                             parcial = readCount / 1000
                             If ProgressBarParcial.Value + parcial <= ProgressBarParcial.Maximum Then ProgressBarParcial.Value += parcial
                             label.Text = String.Format("{0}{1}Descargando {2} KB de {3} KB", o.nombre, vbNewLine, ProgressBarParcial.Value, ProgressBarParcial.Maximum)
                             label.Refresh()
                         Catch ex As Exception
                             If MessageBox.Show("Error; " + ex.Message, "Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1) <> DialogResult.Retry Then
+                                fs.Close()
                                 Throw New Exception("Actualizacion cancelada")
                             End If
                         End Try
@@ -110,7 +115,8 @@ Module _Update
 
         Public Sub New(ByVal o As String)
             Dim desc() As String = o.Split(";")
-            _nombre = desc(0)
+            ' Only the file name is kept, so the package is written inside the folder below.
+            _nombre = IO.Path.GetFileName(desc(0).Replace("\"c, IO.Path.DirectorySeparatorChar))
             _atributos = desc(1)
             _path = desc(2)
             _size = CInt(desc(3))

@@ -108,9 +108,13 @@ Namespace System.Data.SqlServerCe
             Me.SqlDbType = dbType
         End Sub
 
-        ''' <summary>The value as SQL Server Compact stores it for the parameter's type (strings given for numbers are converted).</summary>
+        ''' <summary>
+        ''' The value as SQL Server Compact stores it for the parameter's type (strings given for numbers are converted);
+        ''' a parameter whose value was never set (Nothing) is refused, as SQL Server Compact refuses it.
+        ''' </summary>
         Friend Function Converted() As Object
-            If Value Is Nothing OrElse Value Is DBNull.Value Then Return DBNull.Value
+            If Value Is Nothing Then Throw New SqlCeException("A parameter is missing: " & ParameterName)
+            If Value Is DBNull.Value Then Return DBNull.Value
             Dim inv As CultureInfo = CultureInfo.InvariantCulture
             Select Case SqlDbType
                 Case SqlDbType.Int, SqlDbType.SmallInt, SqlDbType.TinyInt

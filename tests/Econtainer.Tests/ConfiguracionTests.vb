@@ -69,6 +69,7 @@ Public Class ConfiguracionTests
         Dim p2 As PmImpresoraBE = servicio.consultarImpresoras().Single(Function(p) p.nombre = "P2")
         Assert.Equal("COM2:", p2.puerto)
         Assert.Equal(56, p2.PageWidth)
+        Assert.Equal(1, servicio.editarImpresora(p2))
 
         Pulsar("P1", pantalla.BtnPredeterminada)
         Assert.Equal({"P1 Honeywell Bluetooth Si", "P2 PrinterASCII Serial "}, Filas())
@@ -88,7 +89,7 @@ Public Class ConfiguracionTests
     Public Sub PaginaDePruebaEnLaImpresoraElegida()
         Dim salida As String = Path.GetTempFileName()
         Environment.SetEnvironmentVariable("ECONTAINER_PRINTER", salida)
-        servicio.agregarImpresora(New PmImpresoraBE("BT", Printing.Driver.Honeywell, Printing.TipoPuerto.Bluetooth, Nothing, 32, "N"))
+        Assert.Equal(1, servicio.agregarImpresora(New PmImpresoraBE("BT", Printing.Driver.Honeywell, Printing.TipoPuerto.Bluetooth, Nothing, 32, "N")))
         servicio.agregarImpresora(New PmImpresoraBE("COM", Printing.Driver.PrinterASCII, Printing.TipoPuerto.Serial, "COM1:", 48, "N"))
         pantalla.Initialize()
 

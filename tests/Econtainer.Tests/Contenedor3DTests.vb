@@ -91,6 +91,11 @@ Public Class Contenedor3DTests
             pantalla.MIGirar.PerformClick()
             Assert.Contains(If(tipo = "TQ20", "TQ Tanque", "TP Travesaño de Piso"), Tocar(120, 140))
         Next
+
+        ' The two lower corner fittings of the door end stand equally high.
+        Dim P() As Container.Point = Nothing
+        ContainerPoints.loadPoints(P, 2.44, 2.59, 6.06)
+        Assert.Equal(P(14).Y, P(34).Y)
     End Sub
 
 End Class

@@ -30,6 +30,23 @@ Public Class InicioTests
             ' The rate of 2026-06-01 is the latest on or before the day; it is kept locally.
             Assert.Equal(3920.15, trm.valor)
             Assert.Equal(3920.15, New ServiceInspecciones().consultarTrm(Device.fecha).valor)
+
+            ' A menu button is painted again once released, and over its whole face once resized.
+            Dim boton As ImageButton = _frmMenu.BtnTaller
+            Dim llamar = Sub(metodo As String, e As EventArgs) GetType(Control).GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(boton, {e})
+            Dim pintadas As Integer = 0
+            AddHandler boton.Invalidated, Sub() pintadas += 1
+            llamar("OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Assert.Equal(1, pintadas)
+            Dim tamano As Drawing.Size = boton.Size
+            Dim cara As New Drawing.Bitmap(tamano.Width + 20, tamano.Height + 20)
+            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(cara)
+                llamar("OnPaint", New PaintEventArgs(g, boton.ClientRectangle))
+                boton.Size = cara.Size
+                llamar("OnPaint", New PaintEventArgs(g, boton.ClientRectangle))
+            End Using
+            boton.Size = tamano
+            Assert.Equal(boton.BackColor.ToArgb(), cara.GetPixel(cara.Width - 1, cara.Height - 1).ToArgb())
         End Using
     End Sub
 

@@ -19,7 +19,8 @@ Public Class LiquidacionTests
                                         "10|PL|RO|PA|0|2|1|0|4|1|100|2||||", _
                                         "10|PW|RO|CA|40|3|1|0|4|2|10|1||||", "10|PW|RO|CA|20|3|1|0|4|1|5|1||||", _
                                         "10|AB|DO|EN|0|7|1|0|400|1|1000|1||||", "10|AB|DO|EN|0|7|2|401|2500|3|3000|1||||", _
-                                        "10|WF|RO|SO|0|8|1|0|0|0|0|1|0.5+A*2|A*20000+L*1000|6|250000"}
+                                        "10|WF|RO|SO|0|8|1|0|0|0|0|1|0.5+A*2|A*20000+L*1000|6|250000", _
+                                        "10|WQ|RO|SO|0|8|1|0|0|0|0|1|Q*2|Q*1000|6|250000"}
                 costos.Create(fila, db)
             Next
             Dim sobrecargos As New PmSobrecargoDao
@@ -99,6 +100,8 @@ Public Class LiquidacionTests
         Assert.Equal(4.5, r.tiempoHoraHombre)
         Assert.Equal(41000.0, r.valorMaterial)
         Assert.Equal(185000.0, r.valorReparacion)
+        ' A formula in units (Q) takes a lower dimension of 1 only.
+        Assert.Equal("LIQ-003", Assert.Throws(Of Exception)(Sub() Dano("WQ", "RO", "SO", 2, 1)).Message)
     End Sub
 
     <Fact>
