@@ -3,7 +3,6 @@ Public Class CnTipoContenedorBE
     Private _id As Integer
     Private _tipo As String
     Private _tamano As Integer
-    Private _tipoTamano As String
 
     Public Sub New()
 
@@ -12,7 +11,6 @@ Public Class CnTipoContenedorBE
         _id = id
         _tipo = tipo
         _tamano = tamano
-        _tipoTamano = tipo + tamano.ToString
     End Sub
 
     Public Property id As Integer
@@ -30,7 +28,6 @@ Public Class CnTipoContenedorBE
         End Get
         Set(ByVal value As String)
             _tipo = value
-            _tipoTamano = _tipo + _tamano.ToString
         End Set
     End Property
 
@@ -40,13 +37,12 @@ Public Class CnTipoContenedorBE
         End Get
         Set(ByVal value As Integer)
             _tamano = value
-            _tipoTamano = _tipo + _tamano.ToString
         End Set
     End Property
 
     Public ReadOnly Property tipoTamano As String
         Get
-            Return _tipoTamano
+            Return _tipo + _tamano.ToString
         End Get
     End Property
 

@@ -146,7 +146,8 @@ Public Class ImageButton : Inherits Control
                     End If
 
                     Using ImAtt As New ImageAttributes()
-                        ImAtt.SetColorKey(BackgroundImageColor(image), BackgroundImageColor(image))
+                        Dim fondo As Color = BackgroundImageColor(image)
+                        ImAtt.SetColorKey(fondo, fondo)
                         g.DrawImage(image, rImage, 0, 0, image.Width, image.Height, GraphicsUnit.Pixel, ImAtt)
                     End Using
 
