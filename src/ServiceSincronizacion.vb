@@ -1,6 +1,4 @@
 Imports System.Data.SqlServerCe
-Imports Econtainer.DAO
-Imports Econtainer.VO
 
 ''' <summary>
 ''' Reloads the local SQL Server Compact catalogues from the synchronization web service and runs

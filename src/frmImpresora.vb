@@ -1,7 +1,5 @@
 Imports System.Windows.Forms
-Imports HHP.DataCollection.Common
 Imports Econtainer.Printing
-Imports CFPrinterASCII.ASCIIPrinting
 Imports System.Web.Services.Protocols
 
 

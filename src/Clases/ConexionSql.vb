@@ -1,7 +1,6 @@
 Imports System.Data.SqlServerCe
 Imports System.Web.Services
 Imports Econtainer.PrintCENET
-Imports HHP.DataCollection.Common
 Imports Econtainer.WRSincronizacion
 Imports Econtainer.WRTaller
 
