@@ -94,7 +94,7 @@ Public Class FrmMenu
     ''' Click only for the mouse).
     ''' </summary>
     Private Sub FrmMenu_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 115 Then
+        If e.KeyValue = Keys.F4 Then
             Salir()
             e.Handled = True
         ElseIf e.KeyCode = Keys.Enter AndAlso TypeOf ActiveControl Is ImageButton Then

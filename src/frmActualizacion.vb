@@ -56,7 +56,7 @@ Public Class frmActualizacion
         GC.Collect()
     End Sub
 
-    Private Sub BtnInstalar_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnInstalar.Click
+    Private Sub BtnInstalar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnInstalar.Click
         InstalarActualizacion()
     End Sub
 
@@ -133,8 +133,8 @@ Public Class frmActualizacion
         BackForm_Action()
     End Sub
 
-    Private Sub frmIndex_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 115 Then
+    Private Sub frmActualizacion_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
+        If e.KeyValue = Keys.F4 Then
             If MessageBox.Show("Seguro que desea salir de la aplicacion?", "Alerta", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 ServiceAplicacion.Salir(Me)
             End If

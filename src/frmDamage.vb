@@ -116,7 +116,7 @@ Public Class frmDamage
     End Sub
 
     Private Sub frmDamage_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 115 Then
+        If e.KeyValue = Keys.F4 Then
             If MessageBox.Show("Seguro que desea salir de la aplicacion?", "Alerta", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 ServiceAplicacion.Salir(Me)
             End If

@@ -116,7 +116,7 @@ Public Class frmIndex
     End Sub
 
     Private Sub frmIndex_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 115 Then
+        If e.KeyValue = Keys.F4 Then
             Salir()
             e.Handled = True
         End If

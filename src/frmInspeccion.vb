@@ -302,8 +302,8 @@ Public Class frmInspeccion
         Device.NumLookTriger(LblNumLook)
     End Sub
 
-    Private Sub frmIndex_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 115 Then
+    Private Sub frmInspeccion_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
+        If e.KeyValue = Keys.F4 Then
             If MessageBox.Show("Seguro que desea salir de la aplicacion?", "Alerta", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 ServiceAplicacion.Salir(Me)
             End If

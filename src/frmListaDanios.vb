@@ -63,7 +63,7 @@ Public Class frmListaDanios
             End If
         End If
     End Sub
-    Private Sub frmIndex_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    Private Sub frmListaDanios_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If e.KeyValue = Keys.F4 Then
             If MessageBox.Show("Seguro que desea salir de la aplicacion?", _
             "Alerta", MessageBoxButtons.YesNo, MessageBoxIcon.Information, _

@@ -180,7 +180,7 @@ Public Class frmTaller
     End Sub
 
     Private Sub frmTaller_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 115 Then
+        If e.KeyValue = Keys.F4 Then
             If MessageBox.Show("Seguro que desea salir de la aplicacion?", "Alerta", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 ServiceAplicacion.Salir(Me)
             End If
