@@ -2120,9 +2120,7 @@ Partial Public Class Container
     End Class
 #End Region
 
-#Region "OpenTop y Ajusta3"
-
-#Region "OpenTop y Ajusta3"
+#Region "OpenTop"
     Public Class OjaleteCarpaPanelDerecho
         Inherits VigaLateralDerechaSuperior
 
@@ -2172,8 +2170,6 @@ Partial Public Class Container
             nombre = "Cadena Pasador OpenTop"
         End Sub
     End Class
-#End Region
-
 #End Region
 
 #Region "Enumeradores"

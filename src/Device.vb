@@ -11,7 +11,7 @@ Imports HHP.PDTDevice
 ''' </summary>
 Public Class Device
 
-#Region "CHECKERS" 'OK
+#Region "CHECKERS"
     ''' <summary>
     ''' Ancho de display
     ''' </summary>
@@ -33,7 +33,7 @@ Public Class Device
     Private Shared _PartNumber As String
     Private Shared _SpecialPartNumber As String
 
-#Region "BATTERY3"
+#Region "BATTERY"
     '1. BYTE Bits 0-2 are reserved and must be 0. ACLineStatus
     '   Value   Meaning
     '1   (Bit 0 on) The device is powered by AC line.
@@ -61,9 +61,7 @@ Public Class Device
     '     Value   Meaning 
     '  255 This member is unknown. 
 
-#End Region
 
-#Region "BATTERY2"
 
     '1. BYTE ACLineStatus: The state of the power source. If this member is 0, then the device is running on the battery. If it is 1, 
     '   then the device is plugged into AC power. If it is 255, then the power source is unknown likely due to a problem.

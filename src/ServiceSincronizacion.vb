@@ -39,18 +39,7 @@ Public Class ServiceSincronizacion
 
     ''' <summary>
     ''' Consulta si la fecha del handheld esta bien configurada.
-    '''     '
-    '''     '
-    '''     'ENTRADA:
-    '''     '
-    '''     '
-    '''     'SALIDA:
-    '''     '
-    '''     '
-    '''     'PRECONDICIONES:
-    '''     '
-    '''     '
-    '''     </summary>
+    ''' </summary>
     Public Sub VerificarFechaHora()
         ' Any exception here is swallowed, so the caller cannot tell whether the check ran.
         Try
@@ -71,18 +60,7 @@ Public Class ServiceSincronizacion
 
     ''' <summary>
     ''' Verifica si existe una actualizacion
-    '''     '
-    '''     '
-    '''     'ENTRADA:
-    '''     '
-    '''     '
-    '''     'SALIDA:
-    '''     '
-    '''     '
-    '''     'PRECONDICIONES:
-    '''     '
-    '''     '
-    '''     </summary>
+    ''' </summary>
     Public Sub ConsultarActualizaciones()
         Try
             ' updateDevice is True only while GetInfoUpdate runs, and the Finally sets it back to
@@ -101,18 +79,7 @@ Public Class ServiceSincronizacion
 
     ''' <summary>
     ''' Descarga mensajes
-    '''     '
-    '''     '
-    '''     'ENTRADA:
-    '''     '
-    '''     '
-    '''     'SALIDA:
-    '''     '
-    '''     '
-    '''     'PRECONDICIONES:
-    '''     '
-    '''     '
-    '''     </summary>
+    ''' </summary>
     Public Sub EnviarMensajes()
         Try
             Dim message As _Definitions.Message
@@ -781,7 +748,7 @@ Public Class ServiceSincronizacion
     '*********************************************
     ' Servicios
     '*********************************************
-#Region "Metodos para sincronizar Serviciosvicios"
+#Region "Metodos para sincronizar Servicios"
     Public Sub eliminarServiciosHoraHombre()
         Try
             Using db As New SqlCeConnection(_Definitions.SqlCEDataSource)

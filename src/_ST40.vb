@@ -279,7 +279,6 @@ Module _ST40
 
         elementos.Add(New RefuerzoIntVigaLateralIzquierdaSuperior(P, points, Nothing, Nothing))
         elementos.Add(New RefuerzoIntVigaLateralDerechaSuperior(P, points, Nothing, Nothing))
-        '-------------------------------------------- NUEVO -----------------
         elementos.Add(New AnillosSujecionCargaPanelIzquierdo(P, points, Nothing, Nothing))
         ' These later additions follow the same rule: Nothing for pen and brush unless listed with
         ' the pen.
