@@ -11,11 +11,9 @@ Module _FR40
         Dim color_1_metalico As New SolidBrush(Color.FromArgb(0, 64, 128))
         Dim color_2_piso As SolidBrush
         Dim color_3_linea As New Pen(Color.FromArgb(192, 192, 192))
-        Dim color_4_madera As SolidBrush
 
         ' Colores Elemento Piso
         color_2_piso = New SolidBrush(Color.FromArgb(64, 64, 64))
-        color_4_madera = New SolidBrush(Color.FromArgb(64, 64, 64))
 
         ' Elemementos del Container
         elementos.Add(New PanelFrontal(P, points, color_3_linea, color_1_metalico))

@@ -13,7 +13,7 @@ Module _OF40
 
         '****************************  ESTABLECER COLORES ***********************************
 
-        Dim NegroAzabache As SolidBrush = New SolidBrush(Color.FromArgb(0, 64, 128))
+        Dim AzulOficial As SolidBrush = New SolidBrush(Color.FromArgb(0, 64, 128))
         ' Light gray outline, ARGB 192,192,192.
         Dim PenGris As New Pen(Color.FromArgb(192, 192, 192))
         ' Gris fills only PisoLaminado30CM.
@@ -31,49 +31,49 @@ Module _OF40
         Dim Amarillo As SolidBrush = New SolidBrush(Color.DarkKhaki)
         ' PaleGoldenrod fill for the three forro interior panels: frontal, derecho and izquierdo.
         Dim AmarilloPalo As SolidBrush = New SolidBrush(Color.PaleGoldenrod)
-        ' Azul is created from Color.DimGray and fills the four window parts: derecha posterior,
+        ' GrisVentanas is created from Color.DimGray and fills the four window parts: derecha posterior,
         ' derecha frontal, izquierda posterior and izquierda frontal.
-        Dim Azul As SolidBrush = New SolidBrush(Color.DimGray)
+        Dim GrisVentanas As SolidBrush = New SolidBrush(Color.DimGray)
 
         '************************************************************************************
         ' PANEL FRONTAL *********************
-        elementos.Add(New PanelFrontal(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PanelFrontal(P, points, PenGris, AzulOficial))
         ' PANEL IZQUIERDO *********************
-        elementos.Add(New PanelIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PanelIzquierdo(P, points, PenGris, AzulOficial))
         ' PANEL DERECHO *********************
-        elementos.Add(New PanelDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PanelDerecho(P, points, PenGris, AzulOficial))
         ' PANEL SUPERIOR *********************
-        elementos.Add(New PanelTecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PanelTecho(P, points, PenGris, AzulOficial))
         'TRAVESAÑO DE PISO *********************
-        elementos.Add(New TravesanoPiso(P, points, PenGris, NegroAzabache))
+        elementos.Add(New TravesanoPiso(P, points, PenGris, AzulOficial))
         'FORRO INTERIOR PANEL DE MADERA FRONTAL *********************
         elementos.Add(New ForroInteriorPanelMaderaFrontal(P, points, PenGris, AmarilloPalo))
         'FORRO INTERIOR PANEL DE MADERA DERECHO *********************
         elementos.Add(New ForroInteriorPanelMaderaDerecho(P, points, PenGris, AmarilloPalo))
         'VENTANAS *********************
         'VENTANA DERECHA POSTERIOR *********************
-        elementos.Add(New VentanaDerechaPosterior(P, points, PenGris, Azul))
-        ' Only the enclosing VentanaDerechaPosterior above gets PenGris and Azul.
+        elementos.Add(New VentanaDerechaPosterior(P, points, PenGris, GrisVentanas))
+        ' Only the enclosing VentanaDerechaPosterior above gets PenGris and GrisVentanas.
         elementos.Add(New MarcoVentanaDerechaPosterior(P, points, Nothing, Nothing))
         ' The glass follows its frame and, like it, gets neither pen nor brush from this routine.
         elementos.Add(New VidrioVentanaDerechaPosterior(P, points, Nothing, Nothing))
         'VENTANA DERECHA FRONTAL *********************
-        elementos.Add(New VentanaDerechaFrontal(P, points, PenGris, Azul))
-        ' Same pattern as the rear right window: the window part above carries PenGris and Azul.
+        elementos.Add(New VentanaDerechaFrontal(P, points, PenGris, GrisVentanas))
+        ' Same pattern as the rear right window: the window part above carries PenGris and GrisVentanas.
         elementos.Add(New MarcoVentanaDerechaFrontal(P, points, Nothing, Nothing))
         ' Glass for the front right window, added right after its frame with no pen or brush.
         elementos.Add(New VidrioVentanaDerechaFrontal(P, points, Nothing, Nothing))
         'FORRO INTERIOR PANEL DE MADERA IZQUIERDO *********************
         elementos.Add(New ForroInteriorPanelMaderaIzquierdo(P, points, PenGris, AmarilloPalo))
         'VENTANA IZQUIERDA POSTERIOR *********************
-        elementos.Add(New VentanaIzquierdaPosterior(P, points, PenGris, Azul))
+        elementos.Add(New VentanaIzquierdaPosterior(P, points, PenGris, GrisVentanas))
         ' The left side repeats the right-side pattern: VentanaIzquierdaPosterior carries PenGris
-        ' and Azul.
+        ' and GrisVentanas.
         elementos.Add(New MarcoVentanaIzquierdaPosterior(P, points, Nothing, Nothing))
         ' Glass for the rear left window, added after its frame with neither pen nor brush.
         elementos.Add(New VidrioVentanaIzquierdaPosterior(P, points, Nothing, Nothing))
         'VENTANA IZQUIERDA FRONTAL *********************
-        elementos.Add(New VentanaIzquierdaFrontal(P, points, PenGris, Azul))
+        elementos.Add(New VentanaIzquierdaFrontal(P, points, PenGris, GrisVentanas))
         ' The front left window keeps the same order as the other three: window, then frame, then
         ' glass.
         elementos.Add(New MarcoVentanaIzquierdaFrontal(P, points, Nothing, Nothing))
@@ -84,48 +84,48 @@ Module _OF40
         elementos.Add(New Lampara(P, points, Nothing, Nothing))
         ' DADOS ****************************************************
         'DADOS POSTERIORES SUPERIOR IZQUIERDO *********************
-        elementos.Add(New DadoPosteriorSuperiorIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoPosteriorSuperiorIzquierdo(P, points, PenGris, AzulOficial))
         'DADOS POSTERIORES SUPERIOR DERECHO *********************
-        elementos.Add(New DadoPosteriorSuperiorDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoPosteriorSuperiorDerecho(P, points, PenGris, AzulOficial))
         'DADOS POSTERIORES INFERIOR IZQUIERDO *********************
-        elementos.Add(New DadoPosteriorInferiorIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoPosteriorInferiorIzquierdo(P, points, PenGris, AzulOficial))
         'DADOS POSTERIORES INFERIOR DERECHO *********************
-        elementos.Add(New DadoPosteriorInferiorDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoPosteriorInferiorDerecho(P, points, PenGris, AzulOficial))
         'DADOS FRONTALES SUPERIOR IZQUIERDO *********************
-        elementos.Add(New DadoFrontalrSuperiorIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoFrontalrSuperiorIzquierdo(P, points, PenGris, AzulOficial))
         'DADOS FRONTALES SUPERIOR DERECHO  *********************
-        elementos.Add(New DadoFrontalSuperiorDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoFrontalSuperiorDerecho(P, points, PenGris, AzulOficial))
         'DADOS FRONTALES INFERIOR IZQUIERDO *********************
-        elementos.Add(New DadoFrontalInferiorIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoFrontalInferiorIzquierdo(P, points, PenGris, AzulOficial))
         'DADOS FRONTALES INFERIOR DERECHO *********************
-        elementos.Add(New DadoFrontalInferiorDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New DadoFrontalInferiorDerecho(P, points, PenGris, AzulOficial))
         ' POSTES DE ESQUINA POSTERIORES *******************************************
         'POSTES DE ESQUINA POSTERIOR IZQUIERDO *********************
-        elementos.Add(New PostePosteriorIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PostePosteriorIzquierdo(P, points, PenGris, AzulOficial))
         'POSTES DE ESQUINA POSTERIOR DERECHO *********************
-        elementos.Add(New PostePosteriorDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PostePosteriorDerecho(P, points, PenGris, AzulOficial))
         ' POSTES DE ESQUINA FRONTALES *******************************************
         'POSTES DE ESQUINA FRONTAL IZQUIERDO *********************
-        elementos.Add(New PosteFrontalIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PosteFrontalIzquierdo(P, points, PenGris, AzulOficial))
         'POSTES DE ESQUINA FRONTAL DERECHO *********************
-        elementos.Add(New PosteFrontalDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PosteFrontalDerecho(P, points, PenGris, AzulOficial))
         'VIGAS *****************************************************************
         'VIGA FRONTAL SUPERIOR *********************
-        elementos.Add(New VigaFrontalSuperior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaFrontalSuperior(P, points, PenGris, AzulOficial))
         'VIGA FRONTAL INFERIOR *********************
-        elementos.Add(New VigaFrontalInferior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaFrontalInferior(P, points, PenGris, AzulOficial))
         'VIGA LATERAL IZQUIERDA SUPERIOR *********************
-        elementos.Add(New VigaLateralIzquierdaSuperior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaLateralIzquierdaSuperior(P, points, PenGris, AzulOficial))
         'VIGA LATERAL IZQUIERDA INFERIOR *********************
-        elementos.Add(New VigaLateralIzquierdaInferior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaLateralIzquierdaInferior(P, points, PenGris, AzulOficial))
         'VIGA LATERAL DERECHA SUPERIOR *********************
-        elementos.Add(New VigaLateralDerechaSuperior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaLateralDerechaSuperior(P, points, PenGris, AzulOficial))
         'VIGA LATERAL DERECHA INFERIOR *********************
-        elementos.Add(New VigaLateralDerechaInferior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaLateralDerechaInferior(P, points, PenGris, AzulOficial))
         'VIGA POSTERIOR SUPERIOR *********************
-        elementos.Add(New VigaPosteriorSuperior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaPosteriorSuperior(P, points, PenGris, AzulOficial))
         'VIGA POSTERIOR INFERIOR *********************
-        elementos.Add(New VigaPosteriorInferior(P, points, PenGris, NegroAzabache))
+        elementos.Add(New VigaPosteriorInferior(P, points, PenGris, AzulOficial))
         'PLATINA DE EXTENSION POSTERIOR *********************
         elementos.Add(New PlatinaExtensionPosterior(P, points, Nothing, Nothing))
         'PLATINA DE EXTENSION FRONTAL *********************
@@ -150,9 +150,9 @@ Module _OF40
         elementos.Add(New SombreroPiso(P, points, Nothing, Nothing))
         ' PUERTAS IZQUIERDO Y DERECHO *****************************************
         'PANEL PUERTA IZQUIERDO *********************
-        elementos.Add(New PanelPuertaIzquierdo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PanelPuertaIzquierdo(P, points, PenGris, AzulOficial))
         'PANEL PUERTA DERECHO *********************
-        elementos.Add(New PanelPuertaDerecho(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PanelPuertaDerecho(P, points, PenGris, AzulOficial))
         'MARCO PUERTA IZQUIERDO *********************
         elementos.Add(New MarcoPuertaIzquierdo(P, points, Nothing, Nothing))
         'MARCO PUERTA DERECHO *********************
@@ -167,22 +167,22 @@ Module _OF40
         elementos.Add(New BarraJR(P, points, Nothing, Nothing))
         ' BISAGRAS IZQUIERDAS *****************************************
         'BISAGRA POSTERIOR IZQUIERDA 1 *********************
-        elementos.Add(New BisagraPosteriorIzquierda1(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorIzquierda1(P, points, PenGris, AzulOficial))
         'BISAGRA POSTERIOR IZQUIERDA 2 *********************
-        elementos.Add(New BisagraPosteriorIzquierda2(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorIzquierda2(P, points, PenGris, AzulOficial))
         'BISAGRA POSTERIOR IZQUIERDA 3 *********************
-        elementos.Add(New BisagraPosteriorIzquierda3(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorIzquierda3(P, points, PenGris, AzulOficial))
         'BISAGRA POSTERIOR IZQUIERDA 4 *********************
-        elementos.Add(New BisagraPosteriorIzquierda4(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorIzquierda4(P, points, PenGris, AzulOficial))
         ' BISAGRAS DERECHAS *****************************************
         'BISAGRA POSTERIOR DERECHA 1 *********************
-        elementos.Add(New BisagraPosteriorDerecha1(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorDerecha1(P, points, PenGris, AzulOficial))
         'BISAGRA POSTERIOR DERECHA 2 *********************
-        elementos.Add(New BisagraPosteriorDerecha2(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorDerecha2(P, points, PenGris, AzulOficial))
         'BISAGRA POSTERIOR DERECHA 3 *********************
-        elementos.Add(New BisagraPosteriorDerecha3(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorDerecha3(P, points, PenGris, AzulOficial))
         'BISAGRA POSTERIOR DERECHA 4 *********************
-        elementos.Add(New BisagraPosteriorDerecha4(P, points, PenGris, NegroAzabache))
+        elementos.Add(New BisagraPosteriorDerecha4(P, points, PenGris, AzulOficial))
         ' ALETAS DE BISAGRA IZQUIERDAS *****************************************
         'ALETAS DE BISAGRA POSTERIOR IZQUIERDA 1 *********************
         elementos.Add(New AletaBisagraPosteriorIzquierda1(P, points, Nothing, Nothing))
@@ -433,7 +433,7 @@ Module _OF40
         'TAPA BOLSILLO IZQUIERDO 2 **********************
         elementos.Add(New TapaBolsilloIzquierdo2(P, points, Nothing, Nothing))
         'PLACA DE GOLPEO **********************
-        elementos.Add(New PlacaGolpeo(P, points, PenGris, NegroAzabache))
+        elementos.Add(New PlacaGolpeo(P, points, PenGris, AzulOficial))
         'REFUERZO INT VIGA POSTERIOR SUPERIOR **********************
         elementos.Add(New RefuerzoIntVigaPosteriorSuperior(P, points, Nothing, Nothing))
         'REFUERZO INT VIGA FRONTAL SUPERIOR **********************

@@ -12,7 +12,7 @@ Module _OT20
         ' The three-argument Color.FromArgb makes the colour fully opaque (alpha 255). The same
         ' holds for every colour built this way below.
         Dim brush As New System.Drawing.SolidBrush(Color.FromArgb(0, 64, 128))
-        Dim khakiBrush, darkGrayBrush, grayBrush, gasketBrush, goldBrush As System.Drawing.SolidBrush
+        Dim khakiBrush, darkGrayBrush, grayBrush, gasketBrush As System.Drawing.SolidBrush
         Dim pen As New System.Drawing.Pen(Color.FromArgb(192, 192, 192))
         orangeBrush = New System.Drawing.SolidBrush(Color.FromArgb(192, 96, 0))
         darkGrayBrush = New System.Drawing.SolidBrush(Color.FromArgb(64, 64, 64))
@@ -20,7 +20,6 @@ Module _OT20
         ' without changing the laminated floor.
         gasketBrush = New System.Drawing.SolidBrush(Color.FromArgb(64, 64, 64))
         grayBrush = New System.Drawing.SolidBrush(Color.Gray)
-        goldBrush = New System.Drawing.SolidBrush(Color.Goldenrod)
         khakiBrush = New System.Drawing.SolidBrush(Color.DarkKhaki)
         ' Each Add appends, so a part's index in elementos is its position in this sequence.
         ' Inserting, removing or reordering a line shifts the index of every later part.

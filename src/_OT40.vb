@@ -23,7 +23,6 @@ Module _OT40
         Dim Asfalto As New SolidBrush(Color.FromArgb(64, 64, 64))
         'Pincel para uñas, barras de cierre, manijas y retenedores
         Dim Plomo As New SolidBrush(Color.Gray)
-        Dim Dorado As New SolidBrush(Color.Goldenrod)
         'Pincel para la placa CSC
         Dim CremaHueso As New SolidBrush(Color.DarkKhaki)
 

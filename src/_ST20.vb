@@ -16,7 +16,7 @@ Module _ST20
         Dim solid_brush_steel_dark_burnished As SolidBrush
         Dim solid_brush_steel_dark_hot_rolled As SolidBrush
         Dim solid_brush_steel_dark_avarage As SolidBrush
-        Dim solid_brush_steel_steel_rack_coin As SolidBrush
+        Dim solid_brush_csc_plate As SolidBrush
         Dim solid_brush_galvanized_steel As SolidBrush
 
         ' This one pen instance goes to every part that takes a pen below. Changing its colour or
@@ -34,7 +34,7 @@ Module _ST20
         ' Used only by the four PlacaRefuerzo parts.
         solid_brush_galvanized_steel = New SolidBrush(Color.Goldenrod)
         ' Used only by PlacaCSC.
-        solid_brush_steel_steel_rack_coin = New SolidBrush(Color.DarkKhaki)
+        solid_brush_csc_plate = New SolidBrush(Color.DarkKhaki)
 
         ' The list order is set only by the order of these calls. The trailing numbers 1 to 17
         ' match each part's one-based position when the list starts empty, so inserting or
@@ -126,7 +126,7 @@ Module _ST20
         elementos.Add(New Container.OjosYPinBisagraPosteriorDerecha2(P, points, Nothing, Nothing))
         elementos.Add(New Container.OjosYPinBisagraPosteriorDerecha3(P, points, Nothing, Nothing))
         elementos.Add(New Container.OjosYPinBisagraPosteriorDerecha4(P, points, Nothing, Nothing))
-        elementos.Add(New Container.PlacaCSC(P, points, pen_inner_structure, solid_brush_steel_steel_rack_coin))
+        elementos.Add(New Container.PlacaCSC(P, points, pen_inner_structure, solid_brush_csc_plate))
         elementos.Add(New Container.PlacaTIR(P, points, Nothing, Nothing))
         elementos.Add(New Container.SiglaDigitoNumero(P, points, Nothing, Nothing))
         elementos.Add(New Container.CintaAdherida(P, points, Nothing, Nothing))

@@ -13,56 +13,56 @@ Module _ST40
         ' The pen and the brushes below are each created once and shared by every element they are
         ' passed to. None of them is disposed in this routine. A property change on one instance
         ' affects all parts that received it.
-        Dim GrayBrush As New SolidBrush(Color.FromArgb(0, 64, 128))
-        Dim PinBrush As SolidBrush
+        Dim BlueBrush As New SolidBrush(Color.FromArgb(0, 64, 128))
+        Dim GasketBrush As SolidBrush
         Dim DarkGrayBrush As SolidBrush
-        Dim GrayRound As SolidBrush
+        Dim GrayBrush As SolidBrush
         Dim AluminumBrush As SolidBrush
         Dim CSBrush As SolidBrush
         Dim Pen As New Pen(Color.FromArgb(192, 192, 192))
 
-        ' DarkGrayBrush and PinBrush have the same colour but are separate instances. The
+        ' DarkGrayBrush and GasketBrush have the same colour but are separate instances. The
         ' laminated floor and EmpaqueYPlatina can therefore be recoloured independently.
         DarkGrayBrush = New SolidBrush(Color.FromArgb(64, 64, 64))
-        PinBrush = New SolidBrush(Color.FromArgb(64, 64, 64))
-        ' GrayRound is the fill for the lugs, locking bars, handles and retainer assemblies.
+        GasketBrush = New SolidBrush(Color.FromArgb(64, 64, 64))
+        ' GrayBrush is the fill for the lugs, locking bars, handles and retainer assemblies.
         ' Changing it recolours all of them together.
-        GrayRound = New SolidBrush(Color.Gray)
+        GrayBrush = New SolidBrush(Color.Gray)
         AluminumBrush = New SolidBrush(Color.Goldenrod)
         CSBrush = New SolidBrush(Color.DarkKhaki)
 
-        ' Panels, corner pieces, posts and beams all share GrayBrush with the pen. A different
-        ' colour for one group needs its own brush, not a change to GrayBrush.
-        elementos.Add(New PanelFrontal(P, points, Pen, GrayBrush))
-        elementos.Add(New PanelIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New PanelDerecho(P, points, Pen, GrayBrush))
-        elementos.Add(New PanelTecho(P, points, Pen, GrayBrush))
-        elementos.Add(New TravesanoPiso(P, points, Pen, GrayBrush))
+        ' Panels, corner pieces, posts and beams all share BlueBrush with the pen. A different
+        ' colour for one group needs its own brush, not a change to BlueBrush.
+        elementos.Add(New PanelFrontal(P, points, Pen, BlueBrush))
+        elementos.Add(New PanelIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New PanelDerecho(P, points, Pen, BlueBrush))
+        elementos.Add(New PanelTecho(P, points, Pen, BlueBrush))
+        elementos.Add(New TravesanoPiso(P, points, Pen, BlueBrush))
 
-        elementos.Add(New DadoPosteriorSuperiorIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New DadoPosteriorSuperiorDerecho(P, points, Pen, GrayBrush))
-        elementos.Add(New DadoPosteriorInferiorIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New DadoPosteriorInferiorDerecho(P, points, Pen, GrayBrush))
+        elementos.Add(New DadoPosteriorSuperiorIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New DadoPosteriorSuperiorDerecho(P, points, Pen, BlueBrush))
+        elementos.Add(New DadoPosteriorInferiorIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New DadoPosteriorInferiorDerecho(P, points, Pen, BlueBrush))
 
-        elementos.Add(New DadoFrontalrSuperiorIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New DadoFrontalSuperiorDerecho(P, points, Pen, GrayBrush))
-        elementos.Add(New DadoFrontalInferiorIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New DadoFrontalInferiorDerecho(P, points, Pen, GrayBrush))
+        elementos.Add(New DadoFrontalrSuperiorIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New DadoFrontalSuperiorDerecho(P, points, Pen, BlueBrush))
+        elementos.Add(New DadoFrontalInferiorIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New DadoFrontalInferiorDerecho(P, points, Pen, BlueBrush))
 
-        elementos.Add(New PostePosteriorIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New PostePosteriorDerecho(P, points, Pen, GrayBrush))
-        elementos.Add(New posteFrontalIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New posteFrontalDerecho(P, points, Pen, GrayBrush))
+        elementos.Add(New PostePosteriorIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New PostePosteriorDerecho(P, points, Pen, BlueBrush))
+        elementos.Add(New PosteFrontalIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New PosteFrontalDerecho(P, points, Pen, BlueBrush))
 
-        elementos.Add(New VigaFrontalSuperior(P, points, Pen, GrayBrush))
-        elementos.Add(New VigaFrontalInferior(P, points, Pen, GrayBrush))
+        elementos.Add(New VigaFrontalSuperior(P, points, Pen, BlueBrush))
+        elementos.Add(New VigaFrontalInferior(P, points, Pen, BlueBrush))
 
-        elementos.Add(New VigaLateralIzquierdaSuperior(P, points, Pen, GrayBrush))
-        elementos.Add(New VigaLateralIzquierdaInferior(P, points, Pen, GrayBrush))
-        elementos.Add(New VigaLateralDerechaSuperior(P, points, Pen, GrayBrush))
-        elementos.Add(New VigaLateralDerechaInferior(P, points, Pen, GrayBrush))
-        elementos.Add(New VigaPosteriorSuperior(P, points, Pen, GrayBrush))
-        elementos.Add(New VigaPosteriorInferior(P, points, Pen, GrayBrush))
+        elementos.Add(New VigaLateralIzquierdaSuperior(P, points, Pen, BlueBrush))
+        elementos.Add(New VigaLateralIzquierdaInferior(P, points, Pen, BlueBrush))
+        elementos.Add(New VigaLateralDerechaSuperior(P, points, Pen, BlueBrush))
+        elementos.Add(New VigaLateralDerechaInferior(P, points, Pen, BlueBrush))
+        elementos.Add(New VigaPosteriorSuperior(P, points, Pen, BlueBrush))
+        elementos.Add(New VigaPosteriorInferior(P, points, Pen, BlueBrush))
 
         ' Elements given Nothing for both pen and brush get no colour from this routine. Passing
         ' one here only has an effect if that element's constructor uses it.
@@ -82,11 +82,11 @@ Module _ST40
         elementos.Add(New PisoPlank35CM(P, points, Nothing, Nothing))
         elementos.Add(New PisoTratamiento15CM(P, points, Nothing, Nothing))
 
-        ' The door panels below share GrayBrush with the walls. The door frames and reinforcements
+        ' The door panels below share BlueBrush with the walls. The door frames and reinforcements
         ' after them get no pen or brush.
         elementos.Add(New SombreroPiso(P, points, Nothing, Nothing))
-        elementos.Add(New PanelPuertaIzquierdo(P, points, Pen, GrayBrush))
-        elementos.Add(New PanelPuertaDerecho(P, points, Pen, GrayBrush))
+        elementos.Add(New PanelPuertaIzquierdo(P, points, Pen, BlueBrush))
+        elementos.Add(New PanelPuertaDerecho(P, points, Pen, BlueBrush))
 
         elementos.Add(New MarcoPuertaIzquierdo(P, points, Nothing, Nothing))
         elementos.Add(New MarcoPuertaDerecho(P, points, Nothing, Nothing))
@@ -98,17 +98,17 @@ Module _ST40
         elementos.Add(New BarraJR(P, points, Nothing, Nothing))
 
         ' Each side has four hinges, numbered 1 to 4 as separate classes, and each receives the
-        ' pen and GrayBrush. Their flaps, pins, and eye-and-pin parts below receive Nothing. A
+        ' pen and BlueBrush. Their flaps, pins, and eye-and-pin parts below receive Nothing. A
         ' fifth hinge would need new classes and new lines in every one of these groups.
-        elementos.Add(New BisagraPosteriorIzquierda1(P, points, Pen, GrayBrush))
-        elementos.Add(New BisagraPosteriorIzquierda2(P, points, Pen, GrayBrush))
-        elementos.Add(New BisagraPosteriorIzquierda3(P, points, Pen, GrayBrush))
-        elementos.Add(New BisagraPosteriorIzquierda4(P, points, Pen, GrayBrush))
+        elementos.Add(New BisagraPosteriorIzquierda1(P, points, Pen, BlueBrush))
+        elementos.Add(New BisagraPosteriorIzquierda2(P, points, Pen, BlueBrush))
+        elementos.Add(New BisagraPosteriorIzquierda3(P, points, Pen, BlueBrush))
+        elementos.Add(New BisagraPosteriorIzquierda4(P, points, Pen, BlueBrush))
 
-        elementos.Add(New BisagraPosteriorDerecha1(P, points, Pen, GrayBrush))
-        elementos.Add(New BisagraPosteriorDerecha2(P, points, Pen, GrayBrush))
-        elementos.Add(New BisagraPosteriorDerecha3(P, points, Pen, GrayBrush))
-        elementos.Add(New BisagraPosteriorDerecha4(P, points, Pen, GrayBrush))
+        elementos.Add(New BisagraPosteriorDerecha1(P, points, Pen, BlueBrush))
+        elementos.Add(New BisagraPosteriorDerecha2(P, points, Pen, BlueBrush))
+        elementos.Add(New BisagraPosteriorDerecha3(P, points, Pen, BlueBrush))
+        elementos.Add(New BisagraPosteriorDerecha4(P, points, Pen, BlueBrush))
 
         elementos.Add(New AletaBisagraPosteriorIzquierda1(P, points, Nothing, Nothing))
         elementos.Add(New AletaBisagraPosteriorIzquierda2(P, points, Nothing, Nothing))
@@ -155,16 +155,16 @@ Module _ST40
         elementos.Add(New ZunchosAdheridos(P, points, Nothing, Nothing))
 
         ' Upper and lower lugs, locking bars, handles and retainer assemblies get the pen and
-        ' GrayRound. Their holders, brackets, guides, supports, bases and retainers get Nothing.
-        elementos.Add(New UñaSuperior1(P, points, Pen, GrayRound))
-        elementos.Add(New UñaSuperior2(P, points, Pen, GrayRound))
-        elementos.Add(New UñaSuperior3(P, points, Pen, GrayRound))
-        elementos.Add(New UñaSuperior4(P, points, Pen, GrayRound))
+        ' GrayBrush. Their holders, brackets, guides, supports, bases and retainers get Nothing.
+        elementos.Add(New UñaSuperior1(P, points, Pen, GrayBrush))
+        elementos.Add(New UñaSuperior2(P, points, Pen, GrayBrush))
+        elementos.Add(New UñaSuperior3(P, points, Pen, GrayBrush))
+        elementos.Add(New UñaSuperior4(P, points, Pen, GrayBrush))
 
-        elementos.Add(New UñaInferior1(P, points, Pen, GrayRound))
-        elementos.Add(New UñaInferior2(P, points, Pen, GrayRound))
-        elementos.Add(New UñaInferior3(P, points, Pen, GrayRound))
-        elementos.Add(New UñaInferior4(P, points, Pen, GrayRound))
+        elementos.Add(New UñaInferior1(P, points, Pen, GrayBrush))
+        elementos.Add(New UñaInferior2(P, points, Pen, GrayBrush))
+        elementos.Add(New UñaInferior3(P, points, Pen, GrayBrush))
+        elementos.Add(New UñaInferior4(P, points, Pen, GrayBrush))
 
         elementos.Add(New SostenUñaSuperior1(P, points, Nothing, Nothing))
         elementos.Add(New SostenUñaSuperior2(P, points, Nothing, Nothing))
@@ -185,20 +185,20 @@ Module _ST40
         elementos.Add(New MensulaInferior3(P, points, Nothing, Nothing))
         elementos.Add(New MensulaInferior4(P, points, Nothing, Nothing))
 
-        elementos.Add(New BarraDeCierre1(P, points, Pen, GrayRound))
-        elementos.Add(New BarraDeCierre2(P, points, Pen, GrayRound))
-        elementos.Add(New BarraDeCierre3(P, points, Pen, GrayRound))
-        elementos.Add(New BarraDeCierre4(P, points, Pen, GrayRound))
+        elementos.Add(New BarraDeCierre1(P, points, Pen, GrayBrush))
+        elementos.Add(New BarraDeCierre2(P, points, Pen, GrayBrush))
+        elementos.Add(New BarraDeCierre3(P, points, Pen, GrayBrush))
+        elementos.Add(New BarraDeCierre4(P, points, Pen, GrayBrush))
 
         elementos.Add(New GuiaBarraDeCierre1(P, points, Nothing, Nothing))
         elementos.Add(New GuiaBarraDeCierre2(P, points, Nothing, Nothing))
         elementos.Add(New GuiaBarraDeCierre3(P, points, Nothing, Nothing))
         elementos.Add(New GuiaBarraDeCierre4(P, points, Nothing, Nothing))
 
-        elementos.Add(New Manija1(P, points, Pen, GrayRound))
-        elementos.Add(New Manija2(P, points, Pen, GrayRound))
-        elementos.Add(New Manija3(P, points, Pen, GrayRound))
-        elementos.Add(New Manija4(P, points, Pen, GrayRound))
+        elementos.Add(New Manija1(P, points, Pen, GrayBrush))
+        elementos.Add(New Manija2(P, points, Pen, GrayBrush))
+        elementos.Add(New Manija3(P, points, Pen, GrayBrush))
+        elementos.Add(New Manija4(P, points, Pen, GrayBrush))
 
         elementos.Add(New SoporteManija1(P, points, Nothing, Nothing))
         elementos.Add(New SoporteManija2(P, points, Nothing, Nothing))
@@ -208,10 +208,10 @@ Module _ST40
         elementos.Add(New CordelPuerta1(P, points, Nothing, Nothing))
         elementos.Add(New CordelPuerta2(P, points, Nothing, Nothing))
 
-        elementos.Add(New ConjuntoBaseRetenedor1(P, points, Pen, GrayRound))
-        elementos.Add(New ConjuntoBaseRetenedor2(P, points, Pen, GrayRound))
-        elementos.Add(New ConjuntoBaseRetenedor3(P, points, Pen, GrayRound))
-        elementos.Add(New ConjuntoBaseRetenedor4(P, points, Pen, GrayRound))
+        elementos.Add(New ConjuntoBaseRetenedor1(P, points, Pen, GrayBrush))
+        elementos.Add(New ConjuntoBaseRetenedor2(P, points, Pen, GrayBrush))
+        elementos.Add(New ConjuntoBaseRetenedor3(P, points, Pen, GrayBrush))
+        elementos.Add(New ConjuntoBaseRetenedor4(P, points, Pen, GrayBrush))
 
         elementos.Add(New BaseRetenedor1(P, points, Nothing, Nothing))
         elementos.Add(New BaseRetenedor2(P, points, Nothing, Nothing))
@@ -223,8 +223,7 @@ Module _ST40
         elementos.Add(New Retenedor3(P, points, Nothing, Nothing))
         elementos.Add(New Retenedor4(P, points, Nothing, Nothing))
 
-        ' This is PinBrush's only use in this routine, whatever its name suggests.
-        elementos.Add(New EmpaqueYPlatina(P, points, Pen, PinBrush))
+        elementos.Add(New EmpaqueYPlatina(P, points, Pen, GasketBrush))
         elementos.Add(New PlatinaDeEmpaque(P, points, Nothing, Nothing))
 
         elementos.Add(New EmpaqueDePuerta(P, points, Nothing, Nothing))
@@ -268,7 +267,7 @@ Module _ST40
         elementos.Add(New TapaBolsilloIzquierdo2(P, points, Nothing, Nothing))
 
         ' PlacaGolpeo is the only part after the door gear to receive a fill brush.
-        elementos.Add(New PlacaGolpeo(P, points, Pen, GrayBrush))
+        elementos.Add(New PlacaGolpeo(P, points, Pen, BlueBrush))
 
         elementos.Add(New RefuerzoIntVigaPosteriorSuperior(P, points, Nothing, Nothing))
         elementos.Add(New RefuerzoIntVigaFrontalSuperior(P, points, Nothing, Nothing))
