@@ -63,56 +63,56 @@ Partial Public Class Container
 
         'Define Cube Faces
         'Exterior
-        sides(1).p1 = 0
-        sides(1).p2 = 1
-        sides(1).p3 = 2
-        sides(1).p4 = 3
-        sides(2).p1 = 4
-        sides(2).p2 = 5
-        sides(2).p3 = 1
-        sides(2).p4 = 0
-        sides(3).p1 = 7
-        sides(3).p2 = 6
-        sides(3).p3 = 5
-        sides(3).p4 = 4
-        sides(4).p1 = 3
-        sides(4).p2 = 2
-        sides(4).p3 = 6
-        sides(4).p4 = 7
-        sides(5).p1 = 5
-        sides(5).p2 = 6
-        sides(5).p3 = 2
-        sides(5).p4 = 1
-        sides(6).p1 = 0
-        sides(6).p2 = 3
-        sides(6).p3 = 7
-        sides(6).p4 = 4
+        sides(Side.OutBack).p1 = 0
+        sides(Side.OutBack).p2 = 1
+        sides(Side.OutBack).p3 = 2
+        sides(Side.OutBack).p4 = 3
+        sides(Side.OutLeft).p1 = 4
+        sides(Side.OutLeft).p2 = 5
+        sides(Side.OutLeft).p3 = 1
+        sides(Side.OutLeft).p4 = 0
+        sides(Side.OutFront).p1 = 7
+        sides(Side.OutFront).p2 = 6
+        sides(Side.OutFront).p3 = 5
+        sides(Side.OutFront).p4 = 4
+        sides(Side.OutRight).p1 = 3
+        sides(Side.OutRight).p2 = 2
+        sides(Side.OutRight).p3 = 6
+        sides(Side.OutRight).p4 = 7
+        sides(Side.OutDown).p1 = 5
+        sides(Side.OutDown).p2 = 6
+        sides(Side.OutDown).p3 = 2
+        sides(Side.OutDown).p4 = 1
+        sides(Side.OutUp).p1 = 0
+        sides(Side.OutUp).p2 = 3
+        sides(Side.OutUp).p3 = 7
+        sides(Side.OutUp).p4 = 4
 
         'Interior
-        sides(7).p1 = 0
-        sides(7).p2 = 1
-        sides(7).p3 = 2
-        sides(7).p4 = 3
-        sides(8).p1 = 4
-        sides(8).p2 = 5
-        sides(8).p3 = 1
-        sides(8).p4 = 0
-        sides(9).p1 = 7
-        sides(9).p2 = 6
-        sides(9).p3 = 5
-        sides(9).p4 = 4
-        sides(10).p1 = 3
-        sides(10).p2 = 2
-        sides(10).p3 = 6
-        sides(10).p4 = 7
-        sides(11).p1 = 5
-        sides(11).p2 = 6
-        sides(11).p3 = 2
-        sides(11).p4 = 1
-        sides(12).p1 = 0
-        sides(12).p2 = 3
-        sides(12).p3 = 7
-        sides(12).p4 = 4
+        sides(Side.InBack).p1 = 0
+        sides(Side.InBack).p2 = 1
+        sides(Side.InBack).p3 = 2
+        sides(Side.InBack).p4 = 3
+        sides(Side.InLeft).p1 = 4
+        sides(Side.InLeft).p2 = 5
+        sides(Side.InLeft).p3 = 1
+        sides(Side.InLeft).p4 = 0
+        sides(Side.InFront).p1 = 7
+        sides(Side.InFront).p2 = 6
+        sides(Side.InFront).p3 = 5
+        sides(Side.InFront).p4 = 4
+        sides(Side.InRight).p1 = 3
+        sides(Side.InRight).p2 = 2
+        sides(Side.InRight).p3 = 6
+        sides(Side.InRight).p4 = 7
+        sides(Side.InDown).p1 = 5
+        sides(Side.InDown).p2 = 6
+        sides(Side.InDown).p3 = 2
+        sides(Side.InDown).p4 = 1
+        sides(Side.InUp).p1 = 0
+        sides(Side.InUp).p2 = 3
+        sides(Side.InUp).p3 = 7
+        sides(Side.InUp).p4 = 4
 
     End Sub
 
@@ -225,7 +225,7 @@ Partial Public Class Container
         Dim i, k As Integer
         ' Only slots 0–7 are used, one per corner. The states are notFound = 0, visible = 1, drawn
         ' = 2.
-        Dim pointDistances(8) As Integer
+        Dim cornerStates(8) As Integer
 
         Dim notFound As Integer = 0
         Dim visible As Integer = 1
@@ -243,7 +243,7 @@ Partial Public Class Container
         Else
             'Initialize all points
             For k = 0 To 7
-                pointDistances(k) = visible
+                cornerStates(k) = visible
             Next
 
             ' A corner is flagged when its projection falls inside one of the exterior faces it
@@ -273,9 +273,9 @@ Partial Public Class Container
                                     ' then swapped for their interior twins rather than just
                                     ' hidden.
                                     If type.StartsWith("FR") Or type.StartsWith("TQ") Then
-                                        pointDistances(k) = drawn
+                                        cornerStates(k) = drawn
                                     Else
-                                        pointDistances(k) = notFound
+                                        cornerStates(k) = notFound
                                     End If
                                 End If
                             End If
@@ -295,7 +295,7 @@ Partial Public Class Container
             ' Mark invisible/visible faces
 
             For k = 0 To 7
-                If pointDistances(k) = visible Then
+                If cornerStates(k) = visible Then
                 Else
                     For i = 1 To 6
                         If sides(i).p1 = k _
@@ -304,7 +304,7 @@ Partial Public Class Container
                                 Or sides(i).p4 = k Then
 
                             sides(i).Visible = False
-                            If pointDistances(k) = drawn Then
+                            If cornerStates(k) = drawn Then
                                 sides(i + 6).Visible = True
                             End If
                         End If
@@ -420,7 +420,7 @@ Partial Public Class Container
             Try
                 reversedElements = New List(Of Elemento)
                 reversedElements.AddRange(elementos)
-                reversedElements.Reverse(0, reversedElements.Count)
+                reversedElements.Reverse()
 
                 ' Elements are tried last-added first, the reverse of paint's order, so the part
                 ' painted on top is found first. Exterior components are tried before interior
@@ -477,7 +477,7 @@ Partial Public Class Container
                     Next
                 Next
             Catch ex As Exception
-                MsgBox(ex.Message.ToString())
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -721,10 +721,6 @@ Partial Public Class Container
         End Sub
 
         Public Sub New(ByRef _codigo As String, ByRef _nombre As String, ByRef _ubicacion As String, ByRef _posicion As String)
-            codigo = Nothing
-            nombre = Nothing
-            posicion = Nothing
-            ubicacion = Nothing
             codigo = _codigo
             nombre = _nombre
             ubicacion = _ubicacion
