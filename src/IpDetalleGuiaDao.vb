@@ -49,7 +49,7 @@ Public Class IpDetalleGuiaDao
 
         Catch ex As Exception
             queueMessages.Enqueue(New Message("IpDetalleGuiaDao.GetById: " & ex.Message))
-            Debug.WriteLine("Excepcion en 'IpDetalleGuiaDao.GetById'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'IpDetalleGuiaDao.GetListByIdGuia'" & vbLf & ex.Message)
             Throw ex
         End Try
 
@@ -170,27 +170,26 @@ Public Class IpDetalleGuiaDao
         End If
 
         r.algoritmo = 2
-        ' The area is rounded to two decimals first. l(0).dimSuperior is the area the first row
-        ' covers, and faka is the covered share, capped at 1. For a 2 x 3 damage with a first row
-        ' of 4, faka = 4 / 4 = 1.00.
-        Dim dimensionN As Double = Convert.ToDouble(Math.Round(CDec(r.dimInferior * r.dimSuperior), 2))
-        Dim faka As Double = Math.Round(Math.Min(dimensionN, l(0).dimSuperior) / l(0).dimSuperior, 2)
+        ' l(0).dimSuperior is the area the first row covers, and factor is the covered share,
+        ' capped at 1. For a 2 x 3 damage with a first row of 4, factor = 4 / 4 = 1.00.
+        Dim dimensionN As Double = r.dimInferior * r.dimSuperior
+        Dim factor As Double = Math.Round(Math.Min(dimensionN, l(0).dimSuperior) / l(0).dimSuperior, 2)
 
-        r.tiempoHoraHombre = Math.Round(l(0).tiempoHoraHombre * faka, 2)
+        r.tiempoHoraHombre = Math.Round(l(0).tiempoHoraHombre * factor, 2)
         r.valorHoraHombre = Math.Round(r.tiempoHoraHombre * valorHoraHombre, 2)
-        r.valorMaterial = Math.Round(l(0).valorMaterial * _trm * faka, 2)
+        r.valorMaterial = Math.Round(l(0).valorMaterial * _trm * factor, 2)
 
         ' Whatever exceeds the first row's coverage is priced from the second row. In the 2 x 3
-        ' example, 6 - 4 = 2 remains, and a second row of 4 gives faka = 0.50.
+        ' example, 6 - 4 = 2 remains, and a second row of 4 gives factor = 0.50.
         dimensionN -= l(0).dimSuperior
 
         If dimensionN > 0 Then
-            faka = Math.Round(dimensionN / l(1).dimSuperior, 2)
-            r.tiempoHoraHombre += Math.Round(l(1).tiempoHoraHombre * faka, 2)
+            factor = Math.Round(dimensionN / l(1).dimSuperior, 2)
+            r.tiempoHoraHombre += Math.Round(l(1).tiempoHoraHombre * factor, 2)
             ' Labour cost is recomputed from the accumulated hours rather than added, so rounding
             ' is applied once to the total.
             r.valorHoraHombre = Math.Round(r.tiempoHoraHombre * valorHoraHombre, 2)
-            r.valorMaterial += Math.Round(l(1).valorMaterial * _trm * faka, 2)
+            r.valorMaterial += Math.Round(l(1).valorMaterial * _trm * factor, 2)
         End If
         r.valorReparacion = r.valorMaterial + r.valorHoraHombre
 
@@ -204,21 +203,21 @@ Public Class IpDetalleGuiaDao
         End If
 
         r.algoritmo = 3
-        Dim r2 As Double = r.dimInferior * r.dimSuperior
-        r.tiempoHoraHombre = Math.Round(l(0).tiempoHoraHombre * r2, 2)
+        Dim area As Double = r.dimInferior * r.dimSuperior
+        r.tiempoHoraHombre = Math.Round(l(0).tiempoHoraHombre * area, 2)
         r.valorHoraHombre = Math.Round(r.tiempoHoraHombre * valorHoraHombre, 2)
-        r.valorMaterial = Math.Round(l(0).valorMaterial * r2 * _trm, 2)
+        r.valorMaterial = Math.Round(l(0).valorMaterial * area * _trm, 2)
         r.valorReparacion = r.valorHoraHombre + r.valorMaterial
 
     End Sub
     Public Sub Algoritmo3(ByVal l() As TcTablaCostosBE, ByRef r As IpDetalleGuiaBE, ByVal _trm As Double)
 
         Debug.WriteLine("Algoritmo 3: " & l.Length)
-        Dim r2 As Double = r.dimInferior * r.dimSuperior
+        Dim area As Double = r.dimInferior * r.dimSuperior
         ' factor is the excess over the base area as a fraction of it. An area of 6 against a base
         ' of 4 gives 0.5, so hours become 1.5 times the row's hours. An area below the base gives
         ' a negative factor and scales down.
-        Dim factor As Double = (r2 - l(0).dimSuperior) / l(0).dimSuperior
+        Dim factor As Double = (area - l(0).dimSuperior) / l(0).dimSuperior
 
         r.algoritmo = 3
         r.tiempoHoraHombre = Math.Round((l(0).tiempoHoraHombre + l(0).tiempoHoraHombre * factor), 2)
@@ -232,23 +231,23 @@ Public Class IpDetalleGuiaDao
 
         Debug.WriteLine("Algoritmo 7: " & l.Length)
 
-        Dim r2 As Double = Convert.ToDouble(Math.Round(CDec(r.dimInferior * r.dimSuperior), 2))
-        Dim nFound As Boolean = False
+        Dim area As Double = r.dimInferior * r.dimSuperior
+        Dim encontrado As Boolean = False
         r.algoritmo = 7
-        For Each clc As TcTablaCostosBE In l
+        For Each costo As TcTablaCostosBE In l
             ' Bounds are inclusive and the first matching row wins, so overlapping ranges resolve
             ' by row order.
-            If r2 >= clc.dimInferior And r2 <= clc.dimSuperior Then
-                r.tiempoHoraHombre = clc.tiempoHoraHombre
+            If area >= costo.dimInferior And area <= costo.dimSuperior Then
+                r.tiempoHoraHombre = costo.tiempoHoraHombre
                 r.valorHoraHombre = Math.Round(r.tiempoHoraHombre * valorHoraHombre, 2)
                 ' Material is not rounded here; only the total is rounded.
-                r.valorMaterial = clc.valorMaterial * _trm
+                r.valorMaterial = costo.valorMaterial * _trm
                 r.valorReparacion = Math.Round(r.valorMaterial + r.valorHoraHombre, 2)
-                nFound = True
+                encontrado = True
                 Exit For
             End If
         Next
-        If Not nFound Then
+        If Not encontrado Then
             Throw New Exception("LIQ-004")
         End If
 
@@ -291,9 +290,9 @@ Public Class IpDetalleGuiaDao
             formulaHM = Replace(formulaHM, "A", CStr(M2))
         End If
         If (InStr(1, formulaHH, "P") Or InStr(1, formulaHM, "P")) Then
-            Dim M2 As Double = Math.Round(2 * ((r.dimInferior / 30) + (r.dimSuperior / 30)), 2)
-            formulaHH = Replace(formulaHH, "P", CStr(M2))
-            formulaHM = Replace(formulaHM, "P", CStr(M2))
+            Dim perimetro As Double = Math.Round(2 * ((r.dimInferior / 30) + (r.dimSuperior / 30)), 2)
+            formulaHH = Replace(formulaHH, "P", CStr(perimetro))
+            formulaHM = Replace(formulaHM, "P", CStr(perimetro))
         End If
         ' This reads formulaHH after all substitutions, so the letter replacements must stay above
         ' it.
