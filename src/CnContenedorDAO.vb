@@ -52,7 +52,7 @@ Public Class CnContenedorDao
                 Return Nothing
             End If
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'CnContenedorDao.GetBySiglaNumeroDigito'" & vbNewLine & ex.Message)
+            Debug.WriteLine("Excepcion en 'CnContenedorDao.GetById'" & vbNewLine & ex.Message)
             Throw ex
         End Try
     End Function

@@ -52,7 +52,7 @@ Public Class IpGuiaDao
                 ' NOMBRE_CLIENTE are passed without conversion because they can be NULL, and CStr
                 ' or CInt on DBNull.Value throws. Every other column converted here must be
                 ' non-NULL, or the whole read fails.
-                Dim ipGuiaBE As New IpGuiaBE( _
+                Dim guia As New IpGuiaBE( _
                                             CInt(reader("ID_GUIA")), _
                                             reader("ID_DOCUMENTO"), _
                                             CStr(reader("NUMERO_CONTRATO")), _
@@ -104,7 +104,7 @@ Public Class IpGuiaDao
                                             CDbl(reader("VALOR_TOTAL")), _
                                             CStr(reader("TIPO_INSPECCION")), _
                                             CStr(reader("ESTADO_ENVIO")))
-                lista.Add(ipGuiaBE)
+                lista.Add(guia)
             End While
 
             ' The reader is closed only after every row has been read, so the whole list is built
@@ -158,7 +158,7 @@ Public Class IpGuiaDao
             If reader.Read() Then
                 ' The argument order and the uncast nullable columns follow the same rules as in
                 ' GetList.
-                Dim ipGuiaBE As New IpGuiaBE( _
+                Dim guia As New IpGuiaBE( _
                                         CInt(reader("ID_GUIA")), _
                                         reader("ID_DOCUMENTO"), _
                                         CStr(reader("NUMERO_CONTRATO")), _
@@ -213,7 +213,7 @@ Public Class IpGuiaDao
                 ' The reader is closed before returning, so the connection is free for the next
                 ' command.
                 reader.Close()
-                Return ipGuiaBE
+                Return guia
             End If
             ' No row matched, so Nothing is returned.
             reader.Close()
@@ -236,7 +236,7 @@ Public Class IpGuiaDao
             command.Parameters("@ID_GUIA").Value = idGuia
             Return command.ExecuteNonQuery()
         Catch excepcion As Exception
-            Debug.WriteLine("Excepcion en 'IpGuiaDao.eliminarGuia'" + vbLf + excepcion.Message)
+            Debug.WriteLine("Excepcion en 'IpGuiaDao.Delete'" + vbLf + excepcion.Message)
             Throw excepcion
         End Try
     End Function
@@ -256,7 +256,7 @@ Public Class IpGuiaDao
             command.Parameters("@ID_GUIA").Value = idGuia
             Return command.ExecuteNonQuery()
         Catch excepcion As Exception
-            Debug.WriteLine("Excepcion en 'IpGuiaDao.eliminarDetalleGuia'" + vbLf + excepcion.Message)
+            Debug.WriteLine("Excepcion en 'IpGuiaDao.UpdateEstado'" + vbLf + excepcion.Message)
             Throw excepcion
         End Try
     End Function
@@ -427,7 +427,7 @@ Public Class IpGuiaDao
             ' Callers use it to refer to the record they just inserted.
             Return CInt(command.Parameters("@ID_GUIA").Value)
         Catch excepcion As Exception
-            Debug.WriteLine("Excepcion en 'IpGuiaDao.crearGuia'" + vbLf + excepcion.Message)
+            Debug.WriteLine("Excepcion en 'IpGuiaDao.Create'" + vbLf + excepcion.Message)
             Throw excepcion
         End Try
     End Function

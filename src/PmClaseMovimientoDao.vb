@@ -67,7 +67,7 @@ Public Class PmClaseMovimientoDao
         End Try
     End Function
 
-    Public Sub Create(ByVal tipoMovimiento As com_brivivia_econtainer_model_dto_PmClaseMovimientoDTO,
+    Public Sub Create(ByVal claseMovimiento As com_brivivia_econtainer_model_dto_PmClaseMovimientoDTO,
                     ByRef connection As SqlCeConnection,
                     Optional ByRef transaction As SqlCeTransaction = Nothing)
         Try
@@ -82,13 +82,13 @@ Public Class PmClaseMovimientoDao
 
             command.Parameters.Add(New SqlCeParameter("@ID_CLASE_MOVIMIENTO", SqlDbType.Int))
             ' The id is copied from the synchronised record, not generated locally.
-            command.Parameters("@ID_CLASE_MOVIMIENTO").Value = tipoMovimiento.idClaseMovimiento
+            command.Parameters("@ID_CLASE_MOVIMIENTO").Value = claseMovimiento.idClaseMovimiento
 
             command.Parameters.Add(New SqlCeParameter("@NOMBRE", SqlDbType.NVarChar))
-            command.Parameters("@NOMBRE").Value = tipoMovimiento.nombre
+            command.Parameters("@NOMBRE").Value = claseMovimiento.nombre
 
             command.Parameters.Add(New SqlCeParameter("@ID_TIPO_MOVIMIENTO", SqlDbType.Int))
-            command.Parameters("@ID_TIPO_MOVIMIENTO").Value = tipoMovimiento.idTipoMovimiento
+            command.Parameters("@ID_TIPO_MOVIMIENTO").Value = claseMovimiento.idTipoMovimiento
 
             command.ExecuteNonQuery()
 

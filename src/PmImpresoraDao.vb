@@ -117,7 +117,7 @@ Public Class PmImpresoraDao
             Return Nothing
 
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmImpresoraDao.GetByName'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'PmImpresoraDao.GetDefault'" & vbLf & ex.Message)
             Throw (ex)
         End Try
     End Function
@@ -271,7 +271,7 @@ Public Class PmImpresoraDao
             ' Returns the number of rows marked 'Y': 1 for an existing name, 0 otherwise.
             Return command.ExecuteNonQuery()
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmImpresoraDao.ClearDefault'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'PmImpresoraDao.SetDefault'" & vbLf & ex.Message)
             Throw (ex)
         End Try
     End Function

@@ -60,20 +60,20 @@ Public Class PMPatioDao
             Dim rs As SqlCeDataReader = cmd.ExecuteReader()
 
             If rs.Read() Then
-                Dim divisa As New PmPatioBE(
+                Dim patio As New PmPatioBE(
                     CType(rs("ID_PATIO"), Integer),
                     CType(rs("NOMBRE"), String),
                     CType(rs("TIPO_PATIO"), String),
                     CType(rs("ID_SUCURSAL"), Long)
                 )
                 rs.Close()
-                Return divisa
+                Return patio
             Else
                 rs.Close()
                 Return Nothing
             End If
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PMPatioDao.GetByName'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'PMPatioDao.GetById'" & vbLf & ex.Message)
             Throw ex
         End Try
     End Function

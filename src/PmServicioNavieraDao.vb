@@ -22,14 +22,14 @@ Public Class PmServicioNavieraDao
 
             If rs.Read() Then
                 ' A DBNull VALOR_SERVICIO or CODIGO_DIVISA makes CType throw here.
-                Dim naviera As New PmServicioNavieraBE(
+                Dim servicioNaviera As New PmServicioNavieraBE(
                     CType(rs("ID_SUCURSAL"), Integer),
                     CType(rs("ID_NAVIERA"), Integer),
                     CType(rs("VALOR_SERVICIO"), Double),
                     CType(rs("CODIGO_DIVISA"), String)
                 )
                 rs.Close()
-                Return naviera
+                Return servicioNaviera
             Else
                 rs.Close()
                 Return Nothing

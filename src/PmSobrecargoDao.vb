@@ -48,7 +48,7 @@ Public Class PmSobrecargoDao
             Return sobrecargo
 
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmServicioNavieraDao.GetSobrecargoGeneral'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'PmSobrecargoDao.GetSobrecargoGeneral'" & vbLf & ex.Message)
             Throw ex
         End Try
     End Function
@@ -101,7 +101,7 @@ Public Class PmSobrecargoDao
             Return sobrecargo
 
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmServicioNavieraDao.GetSobrecargoEspecifico'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'PmSobrecargoDao.GetSobrecargoEspecifico'" & vbLf & ex.Message)
             Throw ex
         End Try
     End Function

@@ -21,19 +21,19 @@ Public Class PmTasaDao
             ' Delete format the date the same way, so all three match on the day alone.
             command.Parameters("@FECHA").Value = fecha.ToShortDateString()
 
-            Dim vitrualReader As SqlCeDataReader = command.ExecuteReader()
+            Dim reader As SqlCeDataReader = command.ExecuteReader()
 
             ' Only the first matching row is read; Nothing is returned when no rate exists for
             ' that day.
-            If vitrualReader.Read() Then
-                tasa.fecha = vitrualReader.Item("FECHA")
-                tasa.valor = vitrualReader.Item("VALOR")
+            If reader.Read() Then
+                tasa.fecha = reader.Item("FECHA")
+                tasa.valor = reader.Item("VALOR")
 
-                vitrualReader.Close()
+                reader.Close()
 
                 Return tasa
             Else
-                vitrualReader.Close()
+                reader.Close()
 
                 Return Nothing
             End If

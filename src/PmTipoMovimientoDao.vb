@@ -17,13 +17,13 @@ Public Class PmTipoMovimientoDao
             Dim command As SqlCeCommand = New SqlCeCommand(sql, connection)
             Dim listaTipoMovimiento As List(Of PmTipoMovimientoBE) = New List(Of PmTipoMovimientoBE)
 
-            Dim vitrualReader As SqlCeDataReader = command.ExecuteReader()
+            Dim reader As SqlCeDataReader = command.ExecuteReader()
 
-            While vitrualReader.Read()
-                listaTipoMovimiento.Add(New PmTipoMovimientoBE(vitrualReader.Item("ID_TIPO_MOVIMIENTO"), vitrualReader.Item("NOMBRE")))
+            While reader.Read()
+                listaTipoMovimiento.Add(New PmTipoMovimientoBE(reader.Item("ID_TIPO_MOVIMIENTO"), reader.Item("NOMBRE")))
             End While
 
-            vitrualReader.Close()
+            reader.Close()
 
             Return listaTipoMovimiento
         Catch ex As Exception
@@ -51,16 +51,16 @@ Public Class PmTipoMovimientoDao
             command.Parameters.Add(New SqlCeParameter("@ID_TIPO_MOVIMIENTO", SqlDbType.Int))
             command.Parameters("@ID_TIPO_MOVIMIENTO").Value = id
 
-            Dim vitrualReader As SqlCeDataReader = command.ExecuteReader()
+            Dim reader As SqlCeDataReader = command.ExecuteReader()
 
-            If vitrualReader.Read() Then
-                Dim tipoMovimiento As PmTipoMovimientoBE = New PmTipoMovimientoBE(vitrualReader.Item("ID_TIPO_MOVIMIENTO"), vitrualReader.Item("NOMBRE"))
+            If reader.Read() Then
+                Dim tipoMovimiento As PmTipoMovimientoBE = New PmTipoMovimientoBE(reader.Item("ID_TIPO_MOVIMIENTO"), reader.Item("NOMBRE"))
 
-                vitrualReader.Close()
+                reader.Close()
 
                 Return tipoMovimiento
             Else
-                vitrualReader.Close()
+                reader.Close()
 
                 Return Nothing
             End If

@@ -18,7 +18,7 @@ Public Class PmVersionDao
             ' gives Nothing and ToString throws, which is logged and rethrown.
             Return command.ExecuteScalar().ToString()
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmVersion.GetVersion'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'PmVersionDao.GetVersion'" & vbLf & ex.Message)
 
             Throw ex
         End Try

@@ -46,10 +46,10 @@ Public Class TcUbicacionDao
             Dim reader = cmd.ExecuteReader()
 
             If reader.Read() Then
-                Dim elem As New TcUbicacionBE(reader("CODIGO_UBICACION"),
-                                              reader("CODIGO_ELEMENTO"))
+                Dim ubicacion As New TcUbicacionBE(reader("CODIGO_UBICACION"),
+                                                   reader("CODIGO_ELEMENTO"))
                 reader.Close()
-                Return elem
+                Return ubicacion
             End If
             reader.Close()
 
@@ -128,7 +128,7 @@ Public Class TcUbicacionDao
 
             Return list
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'TcElementoUbicacionDao.getListByIdElemento'" + vbLf + ex.Message)
+            Debug.WriteLine("Excepcion en 'TcUbicacionDao.getListByIdElemento'" + vbLf + ex.Message)
             Throw ex
         Finally
 

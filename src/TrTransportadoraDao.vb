@@ -20,7 +20,7 @@ Public Class TrTransportadoraDao
             Return list
 
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmTransportadoraDao.GetList'" + vbLf + ex.Message)
+            Debug.WriteLine("Excepcion en 'TrTransportadoraDao.GetList'" + vbLf + ex.Message)
             Throw ex
         Finally
 
@@ -47,7 +47,7 @@ Public Class TrTransportadoraDao
             cmd.Parameters("@NOMBRE").Value = transportadora.nombre
             Return cmd.ExecuteNonQuery
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmTransportadoraDao.Create'" + vbLf + ex.Message)
+            Debug.WriteLine("Excepcion en 'TrTransportadoraDao.Create'" + vbLf + ex.Message)
             Throw ex
         Finally
 
@@ -64,7 +64,7 @@ Public Class TrTransportadoraDao
             End If
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'PmTransportadoraDao.DeleteAll'" + vbLf + ex.Message)
+            Debug.WriteLine("Excepcion en 'TrTransportadoraDao.DeleteAll'" + vbLf + ex.Message)
             Throw ex
         End Try
     End Sub

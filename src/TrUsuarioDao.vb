@@ -84,9 +84,9 @@ Public Class TrUsuarioDao
             End While
             reader.Close()
 
-            For Each cliente In list
-                If (cliente.idSucursal = idSucursal) Then
-                    Return cliente
+            For Each inspector In list
+                If (inspector.idSucursal = idSucursal) Then
+                    Return inspector
                 End If
             Next
 
