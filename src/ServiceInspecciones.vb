@@ -63,21 +63,21 @@ Public Class ServiceInspecciones
 
 #End Region
 
-    Public Function enviarInspeccion(ByRef o As IpInspeccionBE) As Integer
+    Public Sub enviarInspeccion(ByRef o As IpInspeccionBE)
         Try
             ' "B" marks the inspection as in progress. EnviarInspecciones only picks "W", so it is
             ' not resent while this call runs.
             o.guia.estado = "B"
-            Dim serviceInspecciones As New WRInspeccion.Preliquidacion()
+            Dim webServicePreliquidacion As New WRInspeccion.Preliquidacion()
             ' Starts as an empty array, so an inspection with no details is sent with zero detail
             ' DTOs.
-            Dim dtoPreliquidacion(-1) As WRInspeccion.com_brivivia_econtainer_model_dto_IpDetallePreliquidacionDTO
+            Dim dtoDetallesPreliquidacion(-1) As WRInspeccion.com_brivivia_econtainer_model_dto_IpDetallePreliquidacionDTO
             Dim i As Integer
             For i = 0 To o.detalleGuia.Count - 1
-                ReDim Preserve dtoPreliquidacion(i)
-                dtoPreliquidacion(i) = o.detalleGuia(i).serializeDTO
+                ReDim Preserve dtoDetallesPreliquidacion(i)
+                dtoDetallesPreliquidacion(i) = o.detalleGuia(i).serializeDTO
             Next
-            serviceInspecciones.crearPreliquidacion(o.guia.serializeDTO, dtoPreliquidacion, CType(o.guia.contenedor.serializeDTO, WRInspeccion.com_brivivia_econtainer_model_dto_CnContenedorDTO), usuario.usuario, Device.SerialNumber)
+            webServicePreliquidacion.crearPreliquidacion(o.guia.serializeDTO, dtoDetallesPreliquidacion, CType(o.guia.contenedor.serializeDTO, WRInspeccion.com_brivivia_econtainer_model_dto_CnContenedorDTO), usuario.usuario, Device.SerialNumber)
             ' The server call happens before the local status update. If the local update throws,
             ' the Catch puts the state back to "W" and the inspection becomes eligible again.
             actualizarEstadoInspeccion(o.guia.idGuia, "S")
@@ -93,7 +93,7 @@ Public Class ServiceInspecciones
             End If
             Throw ex
         End Try
-    End Function
+    End Sub
 
     Public Function consultarUsuario(ByVal user As String, ByVal clave As String, ByVal idSucursal As Integer) As TrUsuarioBE
         Try
@@ -125,7 +125,7 @@ Public Class ServiceInspecciones
                 Return pmPatioDao.GetList(db)
             End Using
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.consultarSucursales'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.consultarPatios'" & vbCrLf & ex.Message)
             Throw ex
         End Try
     End Function
@@ -156,19 +156,19 @@ Public Class ServiceInspecciones
         End Try
     End Function
 
-    Public Function eliminarTrm(ByVal fecha As Date) As Boolean
+    Public Sub eliminarTrm(ByVal fecha As Date)
         Try
             Using db As New SqlCeConnection(SqlCEDataSource)
                 db.Open()
                 pmTasaDao.Delete(fecha, db)
             End Using
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.ingreasarTrm'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.eliminarTrm'" & vbCrLf & ex.Message)
             Throw ex
         End Try
-    End Function
+    End Sub
 
-    Public Function ingreasarTrm(ByVal fecha As Date, ByVal valor As Double) As Boolean
+    Public Sub ingreasarTrm(ByVal fecha As Date, ByVal valor As Double)
         Try
             Using db As New SqlCeConnection(SqlCEDataSource)
                 db.Open()
@@ -181,7 +181,7 @@ Public Class ServiceInspecciones
             Debug.WriteLine("Excepcion en 'Service.ingreasarTrm'" & vbCrLf & ex.Message)
             Throw ex
         End Try
-    End Function
+    End Sub
 
     Public Function consultarTipoMovimientos() As List(Of PmTipoMovimientoBE)
         Try
@@ -340,7 +340,7 @@ Public Class ServiceInspecciones
                 tcTablaCostosDao.InitHashtable(db)
             End Using
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.consultarCtCost'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.consultarTablasDeCostos'" & vbCrLf & ex.Message)
             Throw ex
         End Try
     End Sub
@@ -409,7 +409,7 @@ Public Class ServiceInspecciones
                 tr.Rollback()
             Catch
             End Try
-            Debug.WriteLine("Excepcion en 'Service.saveInspection'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.guardarInspeccion'" & vbCrLf & ex.Message)
             Throw ex
         End Try
     End Sub
@@ -429,7 +429,7 @@ Public Class ServiceInspecciones
                 Return o.valorServicio
             End Using
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.CostHoraHombrePda'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.ConsultarValorHoraHombre'" & vbCrLf & ex.Message)
             Throw ex
         End Try
     End Function
@@ -458,7 +458,7 @@ Public Class ServiceInspecciones
                 Return tcTablaCostosDao.GetList(idTabla, codigoElemento, codigoDano, codigoReparacion, tamanoContenedor, db)
             End Using
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.CostHoraHombrePda'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.consultarTablaCostos'" & vbCrLf & ex.Message)
             Throw ex
         End Try
     End Function
@@ -490,7 +490,7 @@ Public Class ServiceInspecciones
                 tr.Commit()
             End Using
             ' Always -1 on success, because the flag is never set to False.
-            Return -If(actualizarListaInspecciones, 1, 0)
+            Return actualizarListaInspecciones
         Catch ex As Exception
             Try
                 tr.Rollback()
@@ -536,7 +536,7 @@ Public Class ServiceInspecciones
             Next
 
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.consultarTablas'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.consultarGuias'" & vbCrLf & ex.Message)
             Throw ex
         End Try
     End Sub
@@ -551,7 +551,7 @@ Public Class ServiceInspecciones
             Next
             Return lista
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.consultarClientesPorNombre'" & vbCrLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.consultarTransportadorasPorNombre'" & vbCrLf & ex.Message)
             Throw ex
         End Try
     End Function
@@ -599,7 +599,7 @@ Public Class ServiceInspecciones
 	End Function
 
 	Public Function DigitoContenedor(ByVal sigla As String, ByVal numero As String) As Integer
-		Dim test As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
+		Dim letras As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
 		Dim values() As Integer = New Integer() {10, 12, 13, 14, 15, 16, 17, 18, 19, 20, 21, _
 		                                         23, 24, 25, 26, 27, 28, 29, 30, 31, 32, _
 		                                         34, 35, 36, 37, 38}
@@ -611,7 +611,7 @@ Public Class ServiceInspecciones
                 ' The first four characters of sigla are weighted 1, 2, 4 and 8. A character
                 ' outside A-Z gives index -1, and a sigla shorter than four characters also
                 ' throws; both end in the Catch.
-                suma += values(test.IndexOf(sigla.ToUpper.Substring(idx, 1))) * potencia
+                suma += values(letras.IndexOf(sigla.ToUpper.Substring(idx, 1))) * potencia
                 potencia += potencia
             Next
 
@@ -620,7 +620,7 @@ Public Class ServiceInspecciones
             potencia = 512
             For idx As Integer = numero.Length - 1 To 0 Step -1
                 suma += (Integer.Parse(numero.Substring(idx, 1)) * potencia)
-                potencia = CInt(potencia / 2)
+                potencia \= 2
             Next
 
             ' A remainder of 10 maps to 0, e.g. suma 120 gives 120 Mod 11 = 10 and returns 0.

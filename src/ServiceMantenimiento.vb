@@ -71,7 +71,7 @@ Public Class ServiceMantenimiento
             End Using
 
         Catch exc As Exception
-            Debug.WriteLine("Excepcion en 'Service.eliminarImpresora'" + vbLf + exc.Message)
+            Debug.WriteLine("Excepcion en 'Service.editarImpresora'" + vbLf + exc.Message)
             Throw exc
         End Try
     End Function
@@ -100,7 +100,7 @@ Public Class ServiceMantenimiento
             End Using
 
         Catch exc As Exception
-            Debug.WriteLine("Excepcion en 'Service.eliminarImpresora'" + vbLf + exc.Message)
+            Debug.WriteLine("Excepcion en 'Service.agregarImpresora'" + vbLf + exc.Message)
             Throw exc
         End Try
     End Function

@@ -501,7 +501,7 @@ Public Class ServiceSincronizacion
                 tns.Commit()
             End Using
         Catch ex As Exception
-            Debug.WriteLine("Excepcion en 'Service.sincronizarTipoContenedore'" & vbLf & ex.Message)
+            Debug.WriteLine("Excepcion en 'Service.sincronizarTipoContenedores'" & vbLf & ex.Message)
             Try
                 tns.Rollback()
             Catch ex1 As Exception
