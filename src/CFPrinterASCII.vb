@@ -71,10 +71,10 @@ Public Class CFPrinterASCII
    ByVal width As Short) As ArrayList
         Try
             Dim outputBuffer As New ArrayList
-            Dim header As String = String.Empty
-            Dim detalle As String
-            Dim elementos As Boolean
-            Dim conGT As Boolean
+            Dim linea As String = String.Empty
+            Dim lineaTotal As String
+            Dim ocultarPrecio As Boolean
+            Dim precioCargado As Boolean
             Dim t As Double
             Dim GlobalTotal As Double
 
@@ -119,33 +119,33 @@ Public Class CFPrinterASCII
             If inspeccion.detalleGuia.Count > 0 Then
                 GlobalTotal = 0.0
                 outputBuffer.Add(vbCrLf)
-                header = String.Empty
+                linea = String.Empty
                 ' Three columns: floor(width / 3), floor(width / 3), then width minus both plus
                 ' one. Example: width 32 gives 10, 10 and 13.
-                header &= FormatString("ELEMENTO", Math.Floor(width / 3), Align.Left, False)
-                header &= FormatString("DANO", Math.Floor(width / 3), Align.Left, False)
-                header &= FormatString("REPARACION", Math.Floor(width - Math.Floor(width / 3) * 2 + 1), Align.Left, True)
-                outputBuffer.Add(header)
-                header = String.Empty
-                header &= FormatString("DIMENSION", Math.Floor(width / 3), Align.Left, False)
-                header &= FormatString("SUBTOTAL", Math.Floor(width / 3), Align.Left, True)
-                outputBuffer.Add(header)
+                linea &= FormatString("ELEMENTO", Math.Floor(width / 3), Align.Left, False)
+                linea &= FormatString("DANO", Math.Floor(width / 3), Align.Left, False)
+                linea &= FormatString("REPARACION", width - Math.Floor(width / 3) * 2 + 1, Align.Left, True)
+                outputBuffer.Add(linea)
+                linea = String.Empty
+                linea &= FormatString("DIMENSION", Math.Floor(width / 3), Align.Left, False)
+                linea &= FormatString("SUBTOTAL", Math.Floor(width / 3), Align.Left, True)
+                outputBuffer.Add(linea)
                 outputBuffer.Add(GetLine("-"c, width))
                 ' When true, amounts are left off every row and the TOTAL label and value are
                 ' omitted, though GlobalTotal is still summed.
-                elementos = (inspeccion.guia.naviera.id = 69 Or inspeccion.guia.naviera.id = 15) And Not patioActual.tipo = "I"
-                conGT = False
+                ocultarPrecio = (inspeccion.guia.naviera.id = 69 Or inspeccion.guia.naviera.id = 15) And Not patioActual.tipo = "I"
+                precioCargado = False
                 For Each DG As IpDetalleGuiaBE In inspeccion.detalleGuia
                     ' A row that throws is skipped silently. If the failure comes after its first
                     ' line was added, only that first line of the row is printed.
                     Try
-                        header = String.Empty
-                        header &= FormatString(DG.elemento.codigo & " " & DG.elemento.nombre, Math.Floor(width / 3), Align.Left, False).ToUpper
-                        header &= FormatString(DG.dano.codigo & " " & DG.dano.nombre, Math.Floor(width / 3), Align.Left, False).ToUpper
-                        header &= FormatString(DG.reparacion.codigo & " " & DG.reparacion.nombre, Math.Floor(width - Math.Floor(width / 3) * 2 + 1), Align.Left, True).ToUpper
-                        outputBuffer.Add(header)
-                        header = String.Empty
-                        header &= FormatString("(" & DG.dimInferior & "*" & DG.dimSuperior & ")", Math.Floor(width / 3), Align.Left, False)
+                        linea = String.Empty
+                        linea &= FormatString(DG.elemento.codigo & " " & DG.elemento.nombre, Math.Floor(width / 3), Align.Left, False).ToUpper
+                        linea &= FormatString(DG.dano.codigo & " " & DG.dano.nombre, Math.Floor(width / 3), Align.Left, False).ToUpper
+                        linea &= FormatString(DG.reparacion.codigo & " " & DG.reparacion.nombre, width - Math.Floor(width / 3) * 2 + 1, Align.Left, True).ToUpper
+                        outputBuffer.Add(linea)
+                        linea = String.Empty
+                        linea &= FormatString("(" & DG.dimInferior & "*" & DG.dimSuperior & ")", Math.Floor(width / 3), Align.Left, False)
                         ' A row is charged only when cargo is "U", the repair value is positive
                         ' and the naviera id is not 7; otherwise it prints $ 0.00 and adds nothing
                         ' to the total.
@@ -155,30 +155,30 @@ Public Class CFPrinterASCII
                             ' culture with comma grouping. "##,##.##" drops trailing zeros and
                             ' shows no leading zero, so 0.5 prints as "$ .5".
                             t += DG.sobrecargo
-                            If Not elementos Then header &= "$ " & t.ToString("##,##.##")
-                            header &= vbCrLf
+                            If Not ocultarPrecio Then linea &= "$ " & t.ToString("##,##.##")
+                            linea &= vbCrLf
                             GlobalTotal += t
-                            conGT = True
+                            precioCargado = True
                         Else
-                            If Not elementos Then header &= "$ 0.00"
-                            header &= vbCrLf
+                            If Not ocultarPrecio Then linea &= "$ 0.00"
+                            linea &= vbCrLf
                         End If
-                        outputBuffer.Add(header)
+                        outputBuffer.Add(linea)
                     Catch
                     End Try
                 Next
                 outputBuffer.Add(GetLine("-"c, width))
-                detalle = String.Empty
-                If Not elementos Then
-                    detalle &= "TOTAL: "
-                    If GlobalTotal > 0.0 And conGT Then
-                        detalle &= "$ " & GlobalTotal.ToString("##,##.##")
+                lineaTotal = String.Empty
+                If Not ocultarPrecio Then
+                    lineaTotal &= "TOTAL: "
+                    If GlobalTotal > 0.0 And precioCargado Then
+                        lineaTotal &= "$ " & GlobalTotal.ToString("##,##.##")
                     Else
-                        detalle &= "$ 0.00"
+                        lineaTotal &= "$ 0.00"
                     End If
                 End If
-                ' When elementos is true detalle stays empty, and an empty line is still added.
-                outputBuffer.Add(detalle)
+                ' When ocultarPrecio is true lineaTotal stays empty, and an empty line is still added.
+                outputBuffer.Add(lineaTotal)
             End If
             outputBuffer.Add(vbCrLf)
             outputBuffer.Add(vbCrLf)
