@@ -3,7 +3,7 @@ Imports System.Net
 
 Module _Update
 
-    Private ftp As String = "http://www.updates.example/econtainer/wm/updates/"
+    Private updatesUrl As String = "http://www.updates.example/econtainer/wm/updates/"
     Private fileInfo As String = "FileInfo.txt"
     Public updateDevice As Boolean = False
 
@@ -12,7 +12,7 @@ Module _Update
 
             Dim info As InfoUpdate = Nothing
 
-            Dim wrObj As WebRequest = WebRequest.Create(ftp & fileInfo)
+            Dim wrObj As WebRequest = WebRequest.Create(updatesUrl & fileInfo)
             Using respObj As WebResponse = wrObj.GetResponse()
 
                 Using stream As Stream = respObj.GetResponseStream()
@@ -31,11 +31,11 @@ Module _Update
                     fs.Close()
 
                     Dim sr As System.IO.StreamReader = System.IO.File.OpenText(pathTemp & "\" & fileInfo)
-                    Dim file As String
+                    Dim linea As String
                     While sr.EndOfStream = False
-                        file = sr.ReadLine()
-                        If file.Split(";"c).Length > 3 Then
-                            info = New InfoUpdate(file)
+                        linea = sr.ReadLine()
+                        If linea.Split(";"c).Length > 3 Then
+                            info = New InfoUpdate(linea)
                             Exit While
                         End If
                     End While
@@ -57,7 +57,7 @@ Module _Update
             ProgressBarParcial.Value = 0
             ProgressBarParcial.Maximum = o.size / 1000
 
-            Dim wrObj As WebRequest = WebRequest.Create(ftp & o.nombre)
+            Dim wrObj As WebRequest = WebRequest.Create(updatesUrl & o.nombre)
             Using respObj As WebResponse = wrObj.GetResponse()
 
                 Using stream As Stream = respObj.GetResponseStream()
@@ -105,9 +105,9 @@ Module _Update
 
     Public Class InfoUpdate
 
-        Public Sub New(ByVal nombre As String, ByVal atributos As String, ByVal path As String, ByVal size As String, ByVal estado As TipoUpdate)
+        Public Sub New(ByVal nombre As String, ByVal version As String, ByVal path As String, ByVal size As String, ByVal estado As TipoUpdate)
             _nombre = nombre
-            _atributos = atributos
+            _version = version
             _path = path
             _size = size
             _estado = estado
@@ -117,11 +117,11 @@ Module _Update
             Dim desc() As String = o.Split(";")
             ' Only the file name is kept, so the package is written inside the folder below.
             _nombre = IO.Path.GetFileName(desc(0).Replace("\"c, IO.Path.DirectorySeparatorChar))
-            _atributos = desc(1)
+            _version = desc(1)
             _path = desc(2)
             _size = CInt(desc(3))
             _estado = TipoUpdate.Pendiente
-            If _atributos <= cabVersion Then
+            If _version <= cabVersion Then
                 _estado = TipoUpdate.Instalado
             End If
             If Not Directory.Exists(_path) Then _path = pathTemp
@@ -137,13 +137,13 @@ Module _Update
             End Set
         End Property
 
-        Private _atributos As String
-        Public Property atributos() As String
+        Private _version As String
+        Public Property version() As String
             Get
-                Return _atributos
+                Return _version
             End Get
             Set(ByVal value As String)
-                _atributos = value
+                _version = value
             End Set
         End Property
 
@@ -177,7 +177,7 @@ Module _Update
             End Set
         End Property
 
-        Public ReadOnly Property estadox() As String
+        Public ReadOnly Property estadoTexto() As String
             Get
                 Select Case _estado
                     Case TipoUpdate.Instalado

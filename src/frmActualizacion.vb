@@ -62,8 +62,6 @@ Public Class frmActualizacion
 
     Private Sub InstalarActualizacion()
         Try
-            Dim lista As New List(Of _Update.InfoUpdate)
-            Dim a = False
             If _Definitions.actualizacion Is Nothing Then
                 Exit Sub
             End If
@@ -84,11 +82,10 @@ Public Class frmActualizacion
             _Update.updateFile(_Definitions.actualizacion, ProgressBarParcial, LblEstado)
             _Definitions.actualizacion.estado = _Update.TipoUpdate.Instalado
             Me.Refresh()
-            lista.Add(_Definitions.actualizacion)
 
             'Borramos el cab de la carpeta de Auto install
             Try
-                Dim encontroCan As String = ""
+                Dim cabEncontrado As String = ""
                 Dim cont As Integer = 0
                 For Each c In System.IO.Directory.GetFiles(_Definitions.pathStorageCard + "\AutoInstall\")
                     Try
@@ -96,14 +93,14 @@ Public Class frmActualizacion
                             cont += 1
                         End If
                         If c.IndexOf("Econtainer.cab") > 0 Then
-                            encontroCan = c
+                            cabEncontrado = c
                         End If
                     Catch ex As Exception
                         _Definitions.queueMessages.Enqueue(New _Definitions.Message("frmActualizacion.File.Delete: " + ex.Message))
                     End Try
                 Next
                 If cont > 1 Then
-                    System.IO.File.Delete(encontroCan)
+                    System.IO.File.Delete(cabEncontrado)
                 End If
             Catch
 
