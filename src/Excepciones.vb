@@ -19,7 +19,7 @@ Module Excepciones
         Next
         Return "SE GENERO UNA EXCEPCION NO DEFINIDA"
     End Function
-    Public Function Contains(ByVal message As String) As String
+    Public Function Contains(ByVal message As String) As Boolean
         Dim Codigo As String
         For Each Codigo In HTExc.Keys
             If message.IndexOf(Codigo) >= 0 Then

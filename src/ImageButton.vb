@@ -9,7 +9,7 @@ Public Class ImageButton : Inherits Control
     Private _ImageEnable As Image
     Private _ImageDisable As Image
     Private _BPushed As Boolean = False
-    Private _M_bmpOffscreen As Bitmap
+    Private _bmpOffscreen As Bitmap
 
     Private _Caption As String
     Private _ImageAlign As Int16
@@ -33,7 +33,7 @@ Public Class ImageButton : Inherits Control
 
 #Region "Declaraciones Pub"
     Public zoom As Double = 1
-    Public f As Font
+    Public fuente As Font
 
 #End Region
 
@@ -43,9 +43,9 @@ Public Class ImageButton : Inherits Control
 
     Public Sub New()
         Size = New Size(24, 24)
-        _ImageAlign = 1
-        _TextAlign = 7
-        f = New Font(FontFamily.GenericSansSerif, 8, FontStyle.Bold)
+        _ImageAlign = Align.TopCenter
+        _TextAlign = Align.BottomCenter
+        fuente = New Font(FontFamily.GenericSansSerif, 8, FontStyle.Bold)
         _Border = False
     End Sub
 
@@ -54,16 +54,16 @@ Public Class ImageButton : Inherits Control
         Me.Location = _location
         Me.Caption = _text
         Me._Border = _border
-        Me.f = _font
+        Me.fuente = _font
         Me.ImageEnable = New Bitmap(Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(_imgEnabled))
         Me.imageDisable = New Bitmap(Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(_imgDisabled))
 
-        While (Me.Height * 0.1) + f.Size + ImageEnable.Height * zoom > Me.Height Or ImageEnable.Height * zoom > Me.Width
+        While (Me.Height * 0.1) + fuente.Size + ImageEnable.Height * zoom > Me.Height Or ImageEnable.Height * zoom > Me.Width
             zoom -= 0.0625
         End While
 
-        Me._ImageAlign = 1
-        Me._TextAlign = 7
+        Me._ImageAlign = Align.TopCenter
+        Me._TextAlign = Align.BottomCenter
     End Sub
 
 #End Region
@@ -74,13 +74,13 @@ Public Class ImageButton : Inherits Control
 
         Try
 
-            If _M_bmpOffscreen IsNot Nothing AndAlso _M_bmpOffscreen.Size <> Me.ClientSize Then
-                _M_bmpOffscreen.Dispose()
-                _M_bmpOffscreen = Nothing
+            If _bmpOffscreen IsNot Nothing AndAlso _bmpOffscreen.Size <> Me.ClientSize Then
+                _bmpOffscreen.Dispose()
+                _bmpOffscreen = Nothing
             End If
-            If _M_bmpOffscreen Is Nothing Then _M_bmpOffscreen = New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height)
+            If _bmpOffscreen Is Nothing Then _bmpOffscreen = New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height)
 
-            Using g As Graphics = Graphics.FromImage(_M_bmpOffscreen)
+            Using g As Graphics = Graphics.FromImage(_bmpOffscreen)
 
                 g.Clear(BackColor)
 
@@ -154,41 +154,41 @@ Public Class ImageButton : Inherits Control
                 End If
 
                 If _Caption <> String.Empty Then
-                    Dim wTexto As Integer = g.MeasureString(Caption, f).Width
-                    Dim hTexto As Integer = g.MeasureString(Caption, f).Height
+                    Dim wTexto As Integer = g.MeasureString(Caption, fuente).Width
+                    Dim hTexto As Integer = g.MeasureString(Caption, fuente).Height
                     Dim xT As Integer
                     Dim yT As Integer
-                    Dim wMargen As Integer = CInt(Width) * 0.05
-                    Dim hMargen As Integer = CInt(Height) * 0.05
+                    Dim wMargen As Integer = Width * 0.05
+                    Dim hMargen As Integer = Height * 0.05
 
                     Select Case _TextAlign
                         Case Align.TopLeft
                             xT = 0 + wMargen
                             yT = 0 + hMargen
                         Case Align.TopCenter
-                            xT = CInt(Width - wTexto) / 2
+                            xT = (Width - wTexto) / 2
                             yT = 0 + hMargen
                         Case Align.TopRight
-                            xT = CInt(Width - wTexto - wMargen)
+                            xT = Width - wTexto - wMargen
                             yT = 0 + hMargen
                         Case Align.MiddleLeft
                             xT = 0 + wMargen
-                            yT = CInt(Height - hTexto) / 2
+                            yT = (Height - hTexto) / 2
                         Case Align.MiddleCenter
-                            xT = CInt(Width - wTexto) / 2
-                            yT = CInt(Height - hTexto) / 2
+                            xT = (Width - wTexto) / 2
+                            yT = (Height - hTexto) / 2
                         Case Align.MiddleRight
-                            xT = CInt(Width - wTexto - wMargen)
-                            yT = CInt(Height - hTexto) / 2
+                            xT = Width - wTexto - wMargen
+                            yT = (Height - hTexto) / 2
                         Case Align.BottomLeft
                             xT = 0 + wMargen
-                            yT = CInt(Height - hTexto - hMargen)
+                            yT = Height - hTexto - hMargen
                         Case Align.BottomCenter
-                            xT = CInt(Width - wTexto) / 2
-                            yT = CInt(Height - hTexto - hMargen)
+                            xT = (Width - wTexto) / 2
+                            yT = Height - hTexto - hMargen
                         Case Align.BottomRight
-                            xT = CInt(Width - wTexto - wMargen)
-                            yT = CInt(Height - hTexto - hMargen)
+                            xT = Width - wTexto - wMargen
+                            yT = Height - hTexto - hMargen
                     End Select
 
                     Dim fc As SolidBrush
@@ -199,9 +199,9 @@ Public Class ImageButton : Inherits Control
                     End If
 
                     If Not _BPushed Then
-                        g.DrawString(_Caption, f, fc, xT, yT)
+                        g.DrawString(_Caption, fuente, fc, xT, yT)
                     Else
-                        g.DrawString(_Caption, f, fc, xT + 1, yT + 1)
+                        g.DrawString(_Caption, fuente, fc, xT + 1, yT + 1)
                     End If
                     fc.Dispose()
 
@@ -215,7 +215,7 @@ Public Class ImageButton : Inherits Control
                     g.DrawRectangle(Pens.White, r)
                 End If
 
-                e.Graphics.DrawImage(_M_bmpOffscreen, 0, 0)
+                e.Graphics.DrawImage(_bmpOffscreen, 0, 0)
 
                 MyBase.OnPaint(e)
             End Using

@@ -85,7 +85,7 @@ Module _Definitions
 
     Public trm As PmTasaBE = Nothing
 
-    Public dtString As Type = Type.GetType("System.String")
+    Public dtString As Type = GetType(String)
 
     Public queueMessages As New Queue(Of Message)
 
