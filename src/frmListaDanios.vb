@@ -96,55 +96,55 @@ Public Class frmListaDanios
         ts.MappingName = "IpDetalleGuiaBE[]"
 
         ' Create a simple value column...
-        Dim boolCol As New DataGridTextBoxColumn()
-        boolCol.MappingName = "item"
-        boolCol.HeaderText = "No"
-        boolCol.Width = 20
-        ts.GridColumnStyles.Add(boolCol)
+        Dim columna As New DataGridTextBoxColumn()
+        columna.MappingName = "item"
+        columna.HeaderText = "No"
+        columna.Width = 20
+        ts.GridColumnStyles.Add(columna)
 
-        boolCol = New DataGridTextBoxColumn()
-        boolCol.MappingName = "descripcionElemento"
-        boolCol.HeaderText = "Elemento"
-        boolCol.Width = 100
-        ts.GridColumnStyles.Add(boolCol)
+        columna = New DataGridTextBoxColumn()
+        columna.MappingName = "descripcionElemento"
+        columna.HeaderText = "Elemento"
+        columna.Width = 100
+        ts.GridColumnStyles.Add(columna)
 
-        boolCol = New DataGridTextBoxColumn()
-        boolCol.MappingName = "descripcionDano"
-        boolCol.HeaderText = "Daño"
-        boolCol.Width = 100
-        ts.GridColumnStyles.Add(boolCol)
+        columna = New DataGridTextBoxColumn()
+        columna.MappingName = "descripcionDano"
+        columna.HeaderText = "Daño"
+        columna.Width = 100
+        ts.GridColumnStyles.Add(columna)
 
-        boolCol = New DataGridTextBoxColumn()
-        boolCol.MappingName = "descripcionReparacion"
-        boolCol.HeaderText = "Reparacion"
-        boolCol.Width = 100
-        ts.GridColumnStyles.Add(boolCol)
+        columna = New DataGridTextBoxColumn()
+        columna.MappingName = "descripcionReparacion"
+        columna.HeaderText = "Reparacion"
+        columna.Width = 100
+        ts.GridColumnStyles.Add(columna)
 
-        boolCol = New DataGridTextBoxColumn()
-        boolCol.MappingName = "ubicacionPosicion"
-        boolCol.HeaderText = "Ubicacion"
-        boolCol.Width = 60
-        ts.GridColumnStyles.Add(boolCol)
+        columna = New DataGridTextBoxColumn()
+        columna.MappingName = "ubicacionPosicion"
+        columna.HeaderText = "Ubicacion"
+        columna.Width = 60
+        ts.GridColumnStyles.Add(columna)
 
-        boolCol = New DataGridTextBoxColumn()
-        boolCol.MappingName = "dimension"
-        boolCol.HeaderText = "Dimension"
-        boolCol.Width = 60
-        ts.GridColumnStyles.Add(boolCol)
+        columna = New DataGridTextBoxColumn()
+        columna.MappingName = "dimension"
+        columna.HeaderText = "Dimension"
+        columna.Width = 60
+        ts.GridColumnStyles.Add(columna)
 
-        boolCol = New DataGridTextBoxColumn()
-        boolCol.MappingName = "valorReparacion"
-        boolCol.HeaderText = "Valor"
-        boolCol.Width = 80
+        columna = New DataGridTextBoxColumn()
+        columna.MappingName = "valorReparacion"
+        columna.HeaderText = "Valor"
+        columna.Width = 80
         ' "C" formats the value as currency in the device's culture.
-        boolCol.Format = "C"
-        ts.GridColumnStyles.Add(boolCol)
+        columna.Format = "C"
+        ts.GridColumnStyles.Add(columna)
 
-        boolCol = New DataGridTextBoxColumn()
-        boolCol.MappingName = "cargo"
-        boolCol.HeaderText = "Cargo"
-        boolCol.Width = 40
-        ts.GridColumnStyles.Add(boolCol)
+        columna = New DataGridTextBoxColumn()
+        columna.MappingName = "cargo"
+        columna.HeaderText = "Cargo"
+        columna.Width = 40
+        ts.GridColumnStyles.Add(columna)
 
         ' Add the DataGridTableStyle instances to 
         ' the GridTableStylesCollection.
