@@ -8,7 +8,7 @@ Public Class Contenedor3DTests
 
     Public Sub New()
         BaseNueva()
-        usuario = New TrUsuarioBE("jperez", "1111", "Juan Perez", 1, "INS_I")
+        usuario = New TrUsuarioBE("jperez", "1111", "Juan Perez", 1, Role.INSPECTOR_INTERIOR)
         inspeccion = New IpInspeccionBE
         _container = Nothing
         _frmDamage = Nothing

@@ -14,20 +14,20 @@ Public Class JobsTests
         Using s As New ServidorCentral(), d As New Dialogos()
             Sincronizar()
             Ingresar("jperez", "1111", 1)
-            Dim inspeccion As IpInspeccionBE = InspeccionEnEspera()
-            Call New ServiceInspecciones().guardarInspeccion(inspeccion)
-            listaInspecciones.Add(inspeccion)
+            Dim enEspera As IpInspeccionBE = InspeccionEnEspera()
+            Call New ServiceInspecciones().guardarInspeccion(enEspera)
+            listaInspecciones.Add(enEspera)
             _Jobs.daemon.Interval = 100
 
             ' The server unreachable for more than three ticks: the inspection waits and is sent once it is back.
             Dim enLinea As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
             Call New ServidorCentral().Dispose()
             Dialogos.Esperar(1000)
-            Assert.Equal("W", inspeccion.guia.estado)
+            Assert.Equal("W", enEspera.guia.estado)
             Net.WebRequest.DefaultWebProxy = enLinea
             queueMessages.Enqueue(New _Definitions.Message("prueba del daemon"))
-            Esperar(Function() queueMessages.Count = 0 And inspeccion.guia.estado = "S")
-            Assert.Equal("S", inspeccion.guia.estado)
+            Esperar(Function() queueMessages.Count = 0 And enEspera.guia.estado = "S")
+            Assert.Equal("S", enEspera.guia.estado)
             Assert.Contains("TCLU", s.Guardado())
             Assert.Contains("prueba del daemon", s.Guardado())
             Assert.Empty(queueMessages)
@@ -91,7 +91,7 @@ Public Class JobsTests
             Environment.SetEnvironmentVariable("ECONTAINER_INSTALLER_LOG", Nothing)
             IO.File.Delete(registro)
             ' The program has left (Application.Exit closed its screens): they are made anew.
-            For Each campo As Reflection.FieldInfo In GetType(frmIndex).Assembly.GetType("Econtainer._Definitions").GetFields()
+            For Each campo As Reflection.FieldInfo In GetType(_Definitions).GetFields()
                 Dim f As Form = TryCast(campo.GetValue(Nothing), Form)
                 If f IsNot Nothing AndAlso f.IsDisposed Then campo.SetValue(Nothing, Nothing)
             Next

@@ -71,7 +71,7 @@ Public Class SincronizacionTests
 
     <Fact>
     Public Sub ConUsuarioSincronizaSuSucursalYVuelveAlMenu()
-        usuario = New TrUsuarioBE("cvalencia", "4444", "Carlos Valencia", 2, "INS_P")
+        usuario = New TrUsuarioBE("cvalencia", "4444", "Carlos Valencia", 2, Role.INSPECTOR_PUERTO)
         sucursalActual = New PmSucursalBE(2, "Buenaventura")
         If _frmMenu Is Nothing Then _frmMenu = New FrmMenu
         Using s As New ServidorCentral()
