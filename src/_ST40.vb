@@ -279,7 +279,7 @@ Module _ST40
         elementos.Add(New RefuerzoIntVigaLateralIzquierdaSuperior(P, points, Nothing, Nothing))
         elementos.Add(New RefuerzoIntVigaLateralDerechaSuperior(P, points, Nothing, Nothing))
         elementos.Add(New AnillosSujecionCargaPanelIzquierdo(P, points, Nothing, Nothing))
-        ' These later additions follow the same rule: Nothing for pen and brush unless listed with
+        ' The parts below follow the same rule: Nothing for pen and brush unless listed with
         ' the pen.
         elementos.Add(New AnillosSujecionCargaPanelDerecho(P, points, Nothing, Nothing))
         elementos.Add(New TravesanoPisoPequeno(P, points, Nothing, Nothing))
